@@ -22,7 +22,7 @@ Public Class FrmConBrowse
         Dim Query As SqlRunner
 
         'build SQL to extract historic conversation for particular switch
-        SQL = "SELECT str_Conversation FROM t_InCidents WHERE fk_int_AutoID_Switches = " & CType(Me.SwitchSelector.SelectedItem, ListItem).AutoID
+        SQL = "SELECT str_Conversation FROM t_InCidents WHERE fk_int_AutoID_Switches = " & CType(Me.SwitchSelector.SelectedItem, ListItem).ID
 
         'execute SQL
         Query = New SqlRunner(SQL, True)

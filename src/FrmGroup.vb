@@ -19,7 +19,7 @@ Public Class FrmGroup
             Case Is = "UPDATE" 'existing record
                 Me.Text = "Editing Existing Group"
                 ' UPDATE needs ActiveItem set, since its text seeds the name box.
-                Me.NameTextBox.Text = CStr(_ActiveItem.Text)
+                Me.NameTextBox.Text = CStr(_ActiveItem.Name)
         End Select
     End Sub
 
@@ -37,7 +37,7 @@ Public Class FrmGroup
                     TriggerClose = True
                 Case Is = "UPDATE" 'existing record
                     ' On success e.Cancel stays False and the form closes.
-                    If PortMonitor.UpdateGroup(CStr(Me.ActiveItem.AutoID), Me.NameTextBox.Text) = True Then
+                    If PortMonitor.UpdateGroup(CStr(Me.ActiveItem.ID), Me.NameTextBox.Text) = True Then
                     Else
                         MsgBox("Group """ & Me.NameTextBox.Text & """ already exists in the Database", MsgBoxStyle.Exclamation)
                         e.Cancel = True

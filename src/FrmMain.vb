@@ -100,7 +100,7 @@ Public Class FrmMain
     'RUN REPORT
     Private Sub ReportButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportButton.Click
 
-        If AppPaths.GetGroupMemberCount(CInt(CType(GroupComboBox.SelectedItem, ComboItem).Value)) = 0 Then
+        If AppPaths.GetNumberSwitches(CInt(CType(GroupComboBox.SelectedItem, ComboItem).Value)) = 0 Then
             MsgBox(StringResources.GetString(-1148911024) & CType(GroupComboBox.SelectedItem, ComboItem).Key, MsgBoxStyle.Information)
             Exit Sub
         ElseIf AppPaths.GetSettingValue(StringResources.GetString(-1148910916)).Length = 0 Then

@@ -488,7 +488,7 @@ Public Class FrmReport
         ' The combiners are recomputed once more after every checkbox holds its loaded state.
         ' Handlers fired earlier in this method saw partly loaded values.
         CBxLOG_Rel_TX.Enabled = ChkBxReliability.Checked And ChkBxTXLoad.Checked
-        CBxLOG_TX_RX.Enabled = ChkBxReliability.Checked Or ChkBxTXLoad.Checked
+        CBxLOG_TX_RX.Enabled = (ChkBxReliability.Checked Or ChkBxTXLoad.Checked) And ChkBxRXLoad.Checked
         CBxLOG_IP_OP.Enabled = ChkBxIPError.Checked And ChkBxOPError.Checked
     End Sub
 End Class

@@ -50,7 +50,7 @@ Public Class FrmSettings
         End If
 
         Dim GroupForm As New FrmGroup
-        GroupForm.FormAction = "Edit"
+        GroupForm.FormAction = "UPDATE"
         GroupForm.ActiveItem = CType(LBxGroups.SelectedItem, ListItem)
         GroupForm.StartPosition = FormStartPosition.CenterParent
         GroupForm.ShowDialog()
@@ -96,7 +96,7 @@ Public Class FrmSettings
         End If
 
         Dim SwitchForm As New FrmSwitch
-        SwitchForm.FormAction = "Edit"
+        SwitchForm.FormAction = "Update Switch"
         ' The selected group goes to the switch form together with the switch being edited.
         SwitchForm.ActiveGroup = CType(Me.LBxGroups.SelectedItem, ListItem)
         SwitchForm.ActiveItem = CType(Me.LBxSwitches.SelectedItem, ListItem)
@@ -121,7 +121,7 @@ Public Class FrmSettings
         End If
 
         Dim GroupForm As New FrmGroup
-        GroupForm.FormAction = "Edit"
+        GroupForm.FormAction = "UPDATE"
         GroupForm.ActiveItem = CType(Me.LBxGroups.SelectedItem, ListItem)
         GroupForm.StartPosition = FormStartPosition.CenterParent
         GroupForm.ShowDialog()
@@ -131,7 +131,7 @@ Public Class FrmSettings
     Private Sub BtnAddGroup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnAddGroup.Click
 
         Dim GroupForm As New FrmGroup
-        GroupForm.FormAction = "New"
+        GroupForm.FormAction = "INSERT"
         GroupForm.StartPosition = FormStartPosition.CenterParent
         GroupForm.ShowDialog()
         PortMonitor.Populate(LBxGroups, 1)
@@ -140,18 +140,18 @@ Public Class FrmSettings
     Private Sub BtnRemGroup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnRemGroup.Click
 
         If LBxGroups.SelectedItem Is Nothing Then
-            MsgBox(StringResolver.GetString(-1148904200), MsgBoxStyle.Exclamation)
+            MsgBox(StringResources.GetString(-1148904200), MsgBoxStyle.Exclamation)
             Exit Sub
         ElseIf CType(LBxGroups.SelectedItem, ListItem).Name = "Default" Then
-            MsgBox(StringResolver.GetString(-1148904238), MsgBoxStyle.Exclamation)
+            MsgBox(StringResources.GetString(-1148904238), MsgBoxStyle.Exclamation)
             Exit Sub
         ElseIf CType(LBxGroups.SelectedItem, ListItem).Name = "All switches" Then
-            MsgBox(StringResolver.GetString(-1148904152), MsgBoxStyle.Exclamation)
+            MsgBox(StringResources.GetString(-1148904152), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
 
         ' The group name sits between the resolved strings of the confirmation prompt.
-        Dim G As MsgBoxResult = MsgBox(StringResolver.GetString(-1148904070) & CType(Me.LBxGroups.SelectedItem, ListItem).Name & StringResolver.GetString(-1148904096) & StringResolver.GetString(-1148904103), MsgBoxStyle.Question + MsgBoxStyle.YesNo)
+        Dim G As MsgBoxResult = MsgBox(StringResources.GetString(-1148904070) & CType(Me.LBxGroups.SelectedItem, ListItem).Name & StringResources.GetString(-1148904096) & StringResources.GetString(-1148904103), MsgBoxStyle.Question + MsgBoxStyle.YesNo)
 
         ' Answering No leaves the group and both lists untouched.
         If G = MsgBoxResult.No Then
@@ -167,8 +167,8 @@ Public Class FrmSettings
     Private Sub BtnAddSwitch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnAddSwitch.Click
 
         Dim SwitchForm As New FrmSwitch
-        SwitchForm.FormAction = "New"
-        If CType(Me.LBxGroups.SelectedItem, ListItem).ID = "All switches" Then
+        SwitchForm.FormAction = "Create Switch"
+        If CType(Me.LBxGroups.SelectedItem, ListItem).Name = "All switches" Then
             'If all switches are selected, the default group is selected for the new switch
             SwitchForm.ActiveGroup = New ListItem("Default", 2)
         Else
@@ -188,7 +188,7 @@ Public Class FrmSettings
         End If
 
         Dim SwitchForm As New FrmSwitch
-        SwitchForm.FormAction = "Edit"
+        SwitchForm.FormAction = "Update Switch"
         SwitchForm.ActiveGroup = CType(LBxGroups.SelectedItem, ListItem)
         SwitchForm.ActiveItem = CType(LBxSwitches.SelectedItem, ListItem)
         SwitchForm.StartPosition = FormStartPosition.CenterParent

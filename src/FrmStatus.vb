@@ -27,14 +27,14 @@ Public Class FrmStatus
         Me.Cursor = Cursors.WaitCursor
         ' Group must be assigned before the form is shown. A GroupID of 1 is titled as loading
         ' every switch.
-        If NxSwitchGroup.GroupID = 1 Then
+        If NxSwitchGroup.Value = 1 Then
             Me.Text = "Loading all..."
         Else
-            Me.Text = "Loading " & NxSwitchGroup.Name & "..."
+            Me.Text = "Loading " & NxSwitchGroup.Key & "..."
         End If
         ' Maximum is the expected switch count. Both the timer and the polling loop stop once
         ' Value reaches it, so with zero switches they stop at once.
-        Me.PBarSwitchStatus.Maximum = AppPaths.GetNumberSwitches(NxSwitchGroup.GroupID)
+        Me.PBarSwitchStatus.Maximum = AppPaths.GetNumberSwitches(NxSwitchGroup.Value)
         Me.PBarSwitchStatus.Value = 0
         ' The poller only reports counts while the collector does the loading, and the two run
         ' side by side.
@@ -112,6 +112,6 @@ Public Class FrmStatus
     End Sub
 
     Private Sub BgWkrCollector_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BgWkrCollector.DoWork
-        AppPaths.LoadStatus(NxSwitchGroup.GroupID)
+        AppPaths.LoadStatus(NxSwitchGroup.Value)
     End Sub
 End Class

@@ -70,10 +70,10 @@ Public Class FrmSwitch
                 Case "Create Switch"
                     ' A False result from Create keeps the form open so the entry can be
                     ' corrected.
-                    e.Cancel = Not (PortMonitor.Create(TBxHostName.Text, TBxUserName.Text, TBxPassword.Text, CType(CBxGroups.SelectedItem, ListItem).RecordId))
+                    e.Cancel = Not (PortMonitor.Create(TBxHostName.Text, TBxUserName.Text, TBxPassword.Text, CType(CBxGroups.SelectedItem, ListItem).ID))
                     bolCanClose = True
                 Case "Update Switch"
-                    If PortMonitor.Update(ActiveItem.RecordId, TBxHostName.Text, TBxUserName.Text, TBxPassword.Text, CType(CBxGroups.SelectedItem, ListItem).RecordId) = False Then
+                    If PortMonitor.Update(ActiveItem.ID, TBxHostName.Text, TBxUserName.Text, TBxPassword.Text, CType(CBxGroups.SelectedItem, ListItem).ID) = False Then
                         MsgBox("A Switch with HostName " & TBxHostName.Text & " already exists.", MsgBoxStyle.Exclamation)
                         e.Cancel = True
                         bolCanClose = True
@@ -89,10 +89,10 @@ Public Class FrmSwitch
         Select Case FormAction
             Case "Create Switch"
                 Text = "Add New Switch"
-                PortMonitor.PopulateList(CBxGroups, ActiveGroup.RecordId, 2)
+                PortMonitor.PopulateList(CBxGroups, ActiveGroup.ID, 2)
             Case "Update Switch"
                 Text = "Update Switch"
-                LoadSwitch(ActiveItem.RecordId)
+                LoadSwitch(ActiveItem.ID)
         End Select
     End Sub
 

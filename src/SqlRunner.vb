@@ -17,8 +17,8 @@ Public NotInheritable Class SqlRunner
     End Sub
 
     Public Shared Sub OpenDatabase()
-        Dim newfile As String = "Data Source=" & AppPaths.DataFolder & ";Version=3;New=False;Synchronous=Off;PRAGMA synchronous = Off;PRAGMA journal_mode = Off"
-        If Not File.Exists(AppPaths.DataFolder & "\swtchwctl.db") Then
+        Dim newfile As String = "Data Source=" & AppPaths.ScratchFolder & ";Version=3;New=False;Synchronous=Off;PRAGMA synchronous = Off;PRAGMA journal_mode = Off"
+        If Not File.Exists(AppPaths.ScratchFolder) Then
             STG_lData = "Невозможно найти БД!!"
             reg = False
             Exit Sub

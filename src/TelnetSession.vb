@@ -73,11 +73,11 @@ Public NotInheritable Class TelnetSession
     End Sub
     Private Sub conn_sync(s As String)
         If InStr(s, "#", CompareMethod.Binary) And sW_prmt = String.Empty Then
-            sW_prmt = Trim(System.Text.RegularExpressions.Regex.Replace(s, "[\w\p{P}~`<>\s\^\*+=|\\(){}]", String.Empty))
+            sW_prmt = Trim(System.Text.RegularExpressions.Regex.Replace(s, "[^\w\p{P}~`<>\^\*+=|\\(){}]", String.Empty))
             sW_prmt = Mid(sW_prmt, 1, InStr(sW_prmt, "#", CompareMethod.Binary) - 1)
         End If
         If InStr(s, ">", CompareMethod.Binary) And sW_prmt = String.Empty Then
-            sW_prmt = Trim(System.Text.RegularExpressions.Regex.Replace(s, "[\w\p{P}~`<>\s\^\*+=|\\(){}]", String.Empty))
+            sW_prmt = Trim(System.Text.RegularExpressions.Regex.Replace(s, "[^\w\p{P}~`<>\^\*+=|\\(){}]", String.Empty))
             sW_prmt = Mid(sW_prmt, 1, InStr(sW_prmt, ">", CompareMethod.Binary) - 1)
         End If
         If InStr(s.ToUpper, "NAME:", CompareMethod.Binary) Then
@@ -92,7 +92,7 @@ Public NotInheritable Class TelnetSession
             Return
         End If
         If InStr(s.ToUpper, "PASSWORD:", CompareMethod.Binary) Then
-            Me.WriteLine(DecryptPassword(passwd))
+            Me.WriteLine(PortMonitor.Retrieve(passwd))
             Me.WriteLine("terminal length 0")
             Me.WriteLine("show logging")
             Me.WriteLine(vbLf)
