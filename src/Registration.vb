@@ -33,7 +33,7 @@ Module Registration
             Case CSW.RegFail : Return "The registration code does not fit the name and e-mail. The program is not registered."
             Case CSW.Register : Return "Register"
             Case CSW.Name : Return "Enter your name, e-mail and registration code:"
-            Case CSW.Click_Here : Return "Click here to buy a registration code"
+            Case CSW.Click_Here : Return "Buy a code here"
             Case Else : Return "The registration code could not be checked:"
         End Select
     End Function
