@@ -59,7 +59,7 @@ Public Class FrmStatus
             Dim DelegateObj As New SwitchesTextSetter(AddressOf Me.SafeSetLabelSwitchesText)
             ' Invoke blocks the worker until the UI thread runs this same method, where
             ' InvokeRequired is false.
-            Me.Invoke(DelegateObj, New Object() {LabelText})
+            Me.LblSwitches.Invoke(DelegateObj, New Object() {LabelText})
         Else
             Me.LblSwitches.Text = LabelText
         End If
@@ -68,7 +68,7 @@ Public Class FrmStatus
     Public Sub SafeSetLabelPortsText(ByVal LabelText As String)
         If Me.LblPorts.InvokeRequired Then
             Dim DelegateObj As New PortsTextSetter(AddressOf Me.SafeSetLabelPortsText)
-            Me.Invoke(DelegateObj, New Object() {LabelText})
+            Me.LblPorts.Invoke(DelegateObj, New Object() {LabelText})
         Else
             Me.LblPorts.Text = LabelText
         End If
@@ -77,7 +77,7 @@ Public Class FrmStatus
     Public Sub SafeSetBarValue(ByVal Value As Integer)
         If Me.PBarSwitchStatus.InvokeRequired Then
             Dim DelegateObj As New BarValueSetter(AddressOf Me.SafeSetBarValue)
-            Me.Invoke(DelegateObj, New Object() {Value})
+            Me.PBarSwitchStatus.Invoke(DelegateObj, New Object() {Value})
         Else
             ' ProgressBar throws if Value falls outside 0 to Maximum, so the session count must
             ' never exceed the switch count.

@@ -23,6 +23,7 @@ Public Class RunFixture
         Dim stub As New ProcessStartInfo("mono", "SwitchStub.exe 127.0.0.1 SW1 admin secret " & log1 & " 127.0.0.2 SW2 admin secret " & log1)
         stub.UseShellExecute = False
         stub.RedirectStandardOutput = True
+        stub.RedirectStandardInput = True
         Switches = Process.Start(stub)
         Switches.StandardOutput.ReadLine()
         Switches.StandardOutput.ReadLine()

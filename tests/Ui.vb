@@ -55,7 +55,9 @@ Friend Module Ui
             ' Nobody expected this window: after a while it is closed, so that a test fails instead of hanging.
             If (Now - Since(top)).TotalSeconds < 20 Then Return
             Messages.Add("unexpected: " & top.Text)
+            Answered.Add(top)
             top.DialogResult = DialogResult.Cancel
+            Return
         End If
         Answered.Add(top)
         Dim action As Action(Of Form) = Answers.Dequeue()
