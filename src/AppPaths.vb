@@ -122,7 +122,11 @@ Module AppPaths
 
     ''' <summary>The ports (interface blocks) of the sessions saved in this run.</summary>
     Public Function GetPortCount() As Integer
-        Return CInt(Query("SELECT IFNULL(SUM(int_Total), 0) FROM t_InCidents WHERE int_Ticks >= @p0", RunStart).ExecuteScalar())
+        Dim count As SQLiteCommand = Query("SELECT IFNULL(SUM(int_Total), 0) FROM t_InCidents WHERE int_Ticks >= @p0", RunStart)
+        ' The status window asks while the sessions save: one at a time on the shared connection.
+        SyncLock count.Connection
+            Return CInt(count.ExecuteScalar())
+        End SyncLock
     End Function
 
     ''' <summary>Text between start and finish of line, each a 1-based position or a marker: the text

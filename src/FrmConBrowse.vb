@@ -28,7 +28,8 @@ Public Class FrmConBrowse
         Query = New SqlRunner(SQL, True)
         Query.Execute()
 
-        'cycle through results
+        'cycle through results; a switch without incidents shows none
+        Me.TBxConversation.Text = String.Empty
         If Query.WasSuccessful() = True Then
             If Query.GetReader().HasRows = True Then
                 ' Each row overwrites the text, so when a switch has several incidents the last

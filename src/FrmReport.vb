@@ -11,10 +11,10 @@ Public Class FrmReport
     ''' </summary>
     Private SureToClose As Boolean = True
     ''' <summary>
-    ''' One field serves the Idle, Reliability, TX and RX boxes. A restore writes back whatever
-    ''' value any of them last recorded on KeyDown or MouseUp.
+    ''' One field for each of the Idle, Reliability, TX and RX boxes. A restore writes back the
+    ''' value that its own box last recorded on KeyDown or MouseUp.
     ''' </summary>
-    Private ValueEditing As Integer
+    Private ValueEditing, ReliabilityEditing, TXEditing, RXEditing As Integer
     Public Sub New()
 
         ' This call is required by the Windows Form Designer.
@@ -25,9 +25,9 @@ Public Class FrmReport
     End Sub
 
     Private Sub FrmReport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' This check runs before the Save/Cancel branch. Whenever none of the seven measure boxes
-        ' is checked, the close is cancelled, whichever button started it.
-        If Not (ChkBxIdle.Checked Or ChkBxReliability.Checked Or ChkBxTXLoad.Checked Or ChkBxRXLoad.Checked Or _
+        ' This check runs before the Save/Cancel branch. When Save finds none of the seven measure
+        ' boxes checked, the close is cancelled; Cancel saves nothing, so it may close.
+        If Not SureToClose And Not (ChkBxIdle.Checked Or ChkBxReliability.Checked Or ChkBxTXLoad.Checked Or ChkBxRXLoad.Checked Or _
                 ChkBxIPError.Checked Or ChkBxOPError.Checked Or ChkBxCollision.Checked) Then
             MsgBox("Error loading report formating, some data was not saved. Previous report formating will be loaded." & vbCrLf & _
                    "If this problem persists, please, contact ValriTec Ltd.", MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton1)
@@ -218,7 +218,7 @@ Public Class FrmReport
                         Handles NUDReliability.KeyUp
         ' The limit for this box is 255, checked here and again in ValueChanged.
         If NUDReliability.Value > 255 Then
-            NUDReliability.Value = ValueEditing
+            NUDReliability.Value = ReliabilityEditing
             MsgBox("Maximum value in this place could be 999!", MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton1)
         End If
     End Sub
@@ -231,7 +231,7 @@ Public Class FrmReport
         ' 2. PUT VALUE BELOW MINIMUM
         ' 3. PUT VALUE CONTAINING ILLEGAL CHARACTER
         ' CODE ADDED TO RECORD LAST KNOWN VALIDATED DATA VALUE ON KEYPRESS
-        ValueEditing = Convert.ToInt32(NUDReliability.Value)
+        ReliabilityEditing = Convert.ToInt32(NUDReliability.Value)
     End Sub
 
     Private Sub NumericUpDown1_ValueChanged(ByVal sender As Object, _
@@ -239,14 +239,14 @@ Public Class FrmReport
                         Handles NUDReliability.ValueChanged
         If NUDReliability.Value > 255 Then
             MsgBox("Maximum value in this place could be 999!", MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton1)
-            NUDReliability.Value = ValueEditing
+            NUDReliability.Value = ReliabilityEditing
         End If
     End Sub
 
     Private Sub NumericUpDown1_MouseUp(ByVal sender As Object, _
                         ByVal e As System.Windows.Forms.MouseEventArgs) _
                         Handles NUDReliability.MouseUp
-        ValueEditing = _
+        ReliabilityEditing = _
               Convert.ToInt32(NUDReliability.Value)
     End Sub
 
@@ -267,10 +267,10 @@ Public Class FrmReport
     Private Sub NumericUpDown2_KeyUp(ByVal sender As Object, _
                         ByVal e As System.Windows.Forms.KeyEventArgs) _
                         Handles NUDTXLoad.KeyUp
-        ' TX Load has the same 255 limit and the same restore-from-ValueEditing rule as
+        ' TX Load has the same 255 limit and the same restore rule, from TXEditing, as
         ' Reliability.
         If NUDTXLoad.Value > 255 Then
-            NUDTXLoad.Value = ValueEditing
+            NUDTXLoad.Value = TXEditing
             MsgBox("Maximum value in this place could be 255!", MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton1)
         End If
     End Sub
@@ -283,7 +283,7 @@ Public Class FrmReport
         ' 2. PUT VALUE BELOW MINIMUM
         ' 3. PUT VALUE CONTAINING ILLEGAL CHARACTER
         ' CODE ADDED TO RECORD LAST KNOWN VALIDATED DATA VALUE ON KEYPRESS
-        ValueEditing = Convert.ToInt32(NUDTXLoad.Value)
+        TXEditing = Convert.ToInt32(NUDTXLoad.Value)
     End Sub
 
     Private Sub NumericUpDown2_ValueChanged(ByVal sender As Object, _
@@ -291,14 +291,14 @@ Public Class FrmReport
                         Handles NUDTXLoad.ValueChanged
         If NUDTXLoad.Value > 255 Then
             MsgBox("Maximum value in this place could be 255!", MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton1)
-            NUDTXLoad.Value = ValueEditing
+            NUDTXLoad.Value = TXEditing
         End If
     End Sub
 
     Private Sub NumericUpDown2_MouseUp(ByVal sender As Object, _
                         ByVal e As System.Windows.Forms.MouseEventArgs) _
                         Handles NUDTXLoad.MouseUp
-        ValueEditing = Convert.ToInt32(NUDTXLoad.Value)
+        TXEditing = Convert.ToInt32(NUDTXLoad.Value)
     End Sub
 
     Private Sub NumericUpDown2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NUDTXLoad.KeyPress
@@ -318,10 +318,10 @@ Public Class FrmReport
     Private Sub NumericUpDown3_KeyUp(ByVal sender As Object, _
                     ByVal e As System.Windows.Forms.KeyEventArgs) _
                     Handles NUDRXLoad.KeyUp
-        ' RX Load has the same 255 limit and the same restore-from-ValueEditing rule as
+        ' RX Load has the same 255 limit and the same restore rule, from RXEditing, as
         ' Reliability.
         If NUDRXLoad.Value > 255 Then
-            NUDRXLoad.Value = ValueEditing
+            NUDRXLoad.Value = RXEditing
             MsgBox("Maximum value in this place could be 255!", MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton1)
         End If
     End Sub
@@ -334,7 +334,7 @@ Public Class FrmReport
         ' 2. PUT VALUE BELOW MINIMUM
         ' 3. PUT VALUE CONTAINING ILLEGAL CHARACTER
         ' CODE ADDED TO RECORD LAST KNOWN VALIDATED DATA VALUE ON KEYPRESS
-        ValueEditing = Convert.ToInt32(NUDRXLoad.Value)
+        RXEditing = Convert.ToInt32(NUDRXLoad.Value)
     End Sub
 
     Private Sub NumericUpDown3_ValueChanged(ByVal sender As Object, _
@@ -342,14 +342,14 @@ Public Class FrmReport
                         Handles NUDRXLoad.ValueChanged
         If NUDRXLoad.Value > 255 Then
             MsgBox("Maximum value in this place could be 255!", MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton1)
-            NUDRXLoad.Value = ValueEditing
+            NUDRXLoad.Value = RXEditing
         End If
     End Sub
 
     Private Sub NumericUpDown3_MouseUp(ByVal sender As Object, _
                         ByVal e As System.Windows.Forms.MouseEventArgs) _
                         Handles NUDRXLoad.MouseUp
-        ValueEditing = _
+        RXEditing = _
             Convert.ToInt32(NUDRXLoad.Value)
     End Sub
 

@@ -26,9 +26,9 @@ Public Class FrmSettings
     End Sub
     Private Sub FrmSettings_OnLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' Both positions go through CInt, so these settings must read back as whole numbers.
-        Me.Top = CInt(PortMonitor.ReadSetting("Settings Window Top"))
-        Me.Left = CInt(PortMonitor.ReadSetting("Settings Window Left"))
+        ' A position saved as "Default" leaves the window where it opens; a number goes through CInt.
+        If PortMonitor.ReadSetting("Settings Window Top") <> "Default" Then Me.Top = CInt(PortMonitor.ReadSetting("Settings Window Top"))
+        If PortMonitor.ReadSetting("Settings Window Left") <> "Default" Then Me.Left = CInt(PortMonitor.ReadSetting("Settings Window Left"))
         Me.TBxRepDir.Text = PortMonitor.ReadSetting("ReportsPath")
         ' The tooltip shows the full path, so a path longer than the box can still be read.
         Me.ToolTip.SetToolTip(TBxRepDir, TBxRepDir.Text)
@@ -72,9 +72,8 @@ Public Class FrmSettings
     Private Sub BtnBrowseRepDir_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnBrowseRepDir.Click
 
         Dim SetFolder As New FolderBrowserDialog
-        Dim DI As New System.IO.DirectoryInfo(TBxRepDir.Text)
-        ' A path that does not exist, or is not a folder, opens the dialog at C:\ instead.
-        If DI.Exists Then
+        ' A path that is empty, does not exist, or is not a folder, opens the dialog at C:\ instead.
+        If System.IO.Directory.Exists(TBxRepDir.Text) Then
             FBrwsDSettings.SelectedPath = TBxRepDir.Text
         Else
             FBrwsDSettings.SelectedPath = "C:\"

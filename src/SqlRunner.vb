@@ -36,26 +36,29 @@ Public NotInheritable Class SqlRunner
 
     Public Sub Execute()
         If reg Then
-            Dim cmd As New SQLiteCommand(st, GetConnection())
-            If sr_slq Then
-                Try
-                    reader1 = cmd.ExecuteReader()
-                Catch ex As SQLiteException
-                    db_e_m = ex.Message
-                    db_er = CInt(ex.ErrorCode)
-                    db_fnc = False
-                    Exit Sub
-                End Try
-            Else
-                Try
-                    cmd.ExecuteNonQuery()
-                Catch ex As SQLiteException
-                    db_e_m = ex.Message
-                    db_er = CInt(ex.ErrorCode)
-                    db_fnc = False
-                    Exit Sub
-                End Try
-            End If
+            ' Sessions save from several threads at once, and the connection serves one at a time.
+            SyncLock connection
+                Dim cmd As New SQLiteCommand(st, GetConnection())
+                If sr_slq Then
+                    Try
+                        reader1 = cmd.ExecuteReader()
+                    Catch ex As SQLiteException
+                        db_e_m = ex.Message
+                        db_er = CInt(ex.ErrorCode)
+                        db_fnc = False
+                        Exit Sub
+                    End Try
+                Else
+                    Try
+                        cmd.ExecuteNonQuery()
+                    Catch ex As SQLiteException
+                        db_e_m = ex.Message
+                        db_er = CInt(ex.ErrorCode)
+                        db_fnc = False
+                        Exit Sub
+                    End Try
+                End If
+            End SyncLock
             db_fnc = True
         Else
             db_e_m = Loc.GetDbEx & STG_lData

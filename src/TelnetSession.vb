@@ -38,7 +38,7 @@ Public NotInheritable Class TelnetSession
             is_open = False
             s_output = ex.Message
             Me.SaveSession()
-            C += 1
+            Threading.Interlocked.Increment(C)
         End Try
     End Sub
     Private Sub conn_sync(r As IAsyncResult)
@@ -55,13 +55,15 @@ Public NotInheritable Class TelnetSession
                 End If
                 Me.SaveSession()
                 is_open = False
-                C += 1
+                Threading.Interlocked.Increment(C)
                 Return
             End If
             Dim s As String = System.Text.Encoding.ASCII.GetString(sbr, 0, readCount)
             s_output += s
             Me.conn_sync(s)
             If login_c > 3 Then
+                Me.SaveSession()
+                Threading.Interlocked.Increment(C)
                 Return
             End If
             Client.GetStream().BeginRead(sbr, 0, 255, New AsyncCallback(AddressOf conn_sync), Nothing)
@@ -69,6 +71,9 @@ Public NotInheritable Class TelnetSession
             MsgBox(Loc.GetReadStr & ex.Message)
             is_open = False
             result = 0
+            Disconnect()
+            Me.SaveSession()
+            Threading.Interlocked.Increment(C)
         End Try
     End Sub
     Private Sub conn_sync(s As String)
@@ -158,7 +163,7 @@ Public NotInheritable Class TelnetSession
         If InStr(res_str, "#") Or res_str = Nothing Then
             res_str = "Ошибка получения версии ОС! НЕ найдено начало строки при отправке комманды! #"
         Else
-            res_str = Mid(res_str, InStr(res_str, "show version | include reload") + 17)
+            res_str = Mid(res_str, InStr(res_str, "show version | include reload") + Len("show version | include reload"))
             Dim sps() As String = res_str.Split(vbLf)
             res_str = String.Empty
             Dim i As Integer

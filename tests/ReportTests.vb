@@ -63,8 +63,16 @@ Public Class ReportTests
             report.NUDTXLoad.Value = 256
             Assert.Equal("Maximum value in this place could be 255!", Messages(0))
             Assert.Equal(20D, report.NUDTXLoad.Value)
+            ' Each box goes back to its own last value, not to the one another box recorded.
+            report.NUDReliability.Value = 30
+            KeyDown(report.NUDReliability)
+            report.NUDIdle.Value = 500
+            KeyDown(report.NUDIdle)
+            Expect(Reply(DialogResult.OK))
+            report.NUDReliability.Value = 300
+            Assert.Equal(30D, report.NUDReliability.Value)
 
-            ' With no measure checked neither Save nor Cancel closes.
+            ' With no measure checked Save does not close.
             report.ChkBxIdle.Checked = False
             Expect(Reply(DialogResult.OK))
             report.BtnSave.PerformClick()

@@ -103,6 +103,9 @@ Public Class RunTests
             Assert.Contains("System returned to ROM by reload", lines)
             browser.SwitchSelector.SelectedIndex = 1
             Assert.Contains("% Login invalid", browser.TBxConversation.Lines)
+            ' A switch with no conversation shows none, not the last one shown.
+            browser.SwitchSelector.SelectedIndex = 3
+            Assert.Equal("", browser.TBxConversation.Text)
         End Using
     End Sub
 
@@ -137,5 +140,39 @@ Public Class RunTests
         Assert.Equal(100000L, AppPaths.pj(line, "BW ", " Kbit"))
         Assert.Equal(0L, AppPaths.pj(line, "BW ", " Mbit"))
         Assert.Equal(5L, AppPaths.pl("     5 packets input, 320 bytes", 1, " packets"))
+    End Sub
+End Class
+
+''' <summary>A telnet session with a device that asks for the user name again and again.</summary>
+Public Class SessionTests
+    <Fact>
+    Public Sub ASessionThatGivesUpAfterFourLoginPromptsIsSavedAndCounted()
+        FreshDatabase()
+        PortMonitor.Create("127.0.0.5", "admin", "secret", 2)
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Parse("127.0.0.5"), 23)
+        listener.Start()
+        ' The device asks for the user name after every line it is sent, until the line closes.
+        Dim device As New Threading.Thread(Sub()
+                                               Try
+                                                   Using client As Net.Sockets.TcpClient = listener.AcceptTcpClient()
+                                                       Dim reader As New StreamReader(client.GetStream())
+                                                       Dim writer As New StreamWriter(client.GetStream()) With {.AutoFlush = True}
+                                                       Do
+                                                           writer.Write(vbCrLf & "Username: ")
+                                                       Loop While reader.ReadLine() IsNot Nothing
+                                                   End Using
+                                               Catch ex As Exception
+                                               End Try
+                                           End Sub)
+        device.Start()
+        TelnetSession.SetSessionCount(0)
+        AppPaths.LoadStatus(2)
+        Dim deadline As Date = Now.AddSeconds(10)
+        While TelnetSession.GetSessionCount() = 0 AndAlso Now < deadline
+            Threading.Thread.Sleep(100)
+        End While
+        listener.Stop()
+        Assert.Equal(1, TelnetSession.GetSessionCount())
+        Assert.Contains("Превышен лимит попыток", CStr(Scalar("SELECT str_Conversation FROM t_InCidents")))
     End Sub
 End Class

@@ -158,6 +158,18 @@ Public Class SettingsTests
             settings.Show()
             Assert.Equal(folder, settings.TBxRepDir.Text)
             Assert.Equal(New Point(150, 60), settings.Location)
+            ' A window closed past the top edge keeps its left, and an empty folder box browses from C:\.
+            settings.Location = New Point(150, -40)
+            settings.TBxRepDir.Text = ""
+            Expect(Sub(dialog) dialog.DialogResult = DialogResult.Cancel)
+            settings.BtnBrowseRepDir.PerformClick()
+            Assert.True(AllAnswered())
+            Assert.Equal("C:\", settings.FBrwsDSettings.SelectedPath)
+            settings.Close()
+        End Using
+        Using settings As New FrmSettings
+            settings.Show()
+            Assert.Equal(150, settings.Left)
         End Using
     End Sub
 End Class
