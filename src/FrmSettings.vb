@@ -27,8 +27,10 @@ Public Class FrmSettings
     Private Sub FrmSettings_OnLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' A position saved as "Default" leaves the window where it opens; a number goes through CInt.
-        If PortMonitor.ReadSetting("Settings Window Top") <> "Default" Then Me.Top = CInt(PortMonitor.ReadSetting("Settings Window Top"))
-        If PortMonitor.ReadSetting("Settings Window Left") <> "Default" Then Me.Left = CInt(PortMonitor.ReadSetting("Settings Window Left"))
+        Dim SavedTop As String = PortMonitor.ReadSetting("Settings Window Top")
+        Dim SavedLeft As String = PortMonitor.ReadSetting("Settings Window Left")
+        If SavedTop <> "Default" Then Me.Top = CInt(SavedTop)
+        If SavedLeft <> "Default" Then Me.Left = CInt(SavedLeft)
         Me.TBxRepDir.Text = PortMonitor.ReadSetting("ReportsPath")
         ' The tooltip shows the full path, so a path longer than the box can still be read.
         Me.ToolTip.SetToolTip(TBxRepDir, TBxRepDir.Text)
