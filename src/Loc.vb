@@ -3,7 +3,7 @@
 ''' the INSERT into t_InCidents that TelnetSession.SaveSession puts around each quoted value.
 ''' </summary>
 Public NotInheritable Class Loc
-    Private Const NextValue As String = "', '"
+    Public Const NextValue As String = "', '"
 
     Public Shared Function GetDbEx() As String
         Return "Ошибка базы данных: "
@@ -23,21 +23,5 @@ Public NotInheritable Class Loc
 
     Public Shared Function GetInsertCmd() As String
         Return "INSERT INTO t_InCidents (fk_int_AutoID_Switches, str_Prompt, str_Conversation, str_Version, int_Result, int_Total, int_Ok, int_Failed, int_Ticks) VALUES ('"
-    End Function
-
-    Public Shared Function GetLogDevice() As String
-        Return NextValue
-    End Function
-
-    Public Shared Function GetLogFirm() As String
-        Return NextValue
-    End Function
-
-    Public Shared Function GetLogTotlDevCmd() As String
-        Return NextValue
-    End Function
-
-    Public Shared Function GetLogOkTotal() As String
-        Return NextValue
     End Function
 End Class

@@ -1,103 +1,103 @@
 Imports System.IO, System.Net, System.Net.Sockets
 
 Public NotInheritable Class TelnetSession
-    Private Shared C As Integer = 0
-    Private addr As String, login As String, passwd As String, s_count, succefull_c As Integer, UnSuccefull_c As Integer, login_c As Integer, sW_prmt As String, s_output As String, result As Integer, res_str As String, is_open As Boolean, sstamp As Long
-    Private lst As New ArrayList
+    Private Shared SessionCount As Integer = 0
+    Private hostName As String, userName As String, password As String, recordCount, okCount As Integer, failedCount As Integer, loginPrompts As Integer, prompt As String, output As String, result As Integer, version As String, running As Boolean, switchId As Long
+    Private records As New ArrayList
     Private Client As TcpClient
-    Private sbr(255) As Byte
+    Private buffer(255) As Byte
     Public Shared Sub SetSessionCount(ByVal val As Integer)
-        TelnetSession.C = val
+        TelnetSession.SessionCount = val
     End Sub
     Public Function IsRunning() As Boolean
-        Return is_open
+        Return running
     End Function
-    Public Sub New(ByVal sstamp As Long, ByVal address As String, ByVal settings As String, ByVal passwd As String)
-        Me.sstamp = sstamp
-        Me.addr = address
-        Me.login = settings
-        Me.passwd = passwd
-        Me.s_count = 0
-        Me.succefull_c = 0
-        Me.UnSuccefull_c = 0
-        Me.sW_prmt = String.Empty
-        Me.login_c = 0
+    Public Sub New(ByVal switchId As Long, ByVal hostName As String, ByVal userName As String, ByVal password As String)
+        Me.switchId = switchId
+        Me.hostName = hostName
+        Me.userName = userName
+        Me.password = password
+        Me.recordCount = 0
+        Me.okCount = 0
+        Me.failedCount = 0
+        Me.prompt = String.Empty
+        Me.loginPrompts = 0
     End Sub
     Public Shared Function GetSessionCount() As Integer
-        Return TelnetSession.C
+        Return TelnetSession.SessionCount
     End Function
     Public Sub Connect()
         Try
-            is_open = True
-            Client = New TcpClient(Me.addr, 23)
+            running = True
+            Client = New TcpClient(Me.hostName, 23)
             Client.ReceiveTimeout = 2000
             Client.SendTimeout = 2000
-            Client.GetStream().BeginRead(sbr, 0, 255, New AsyncCallback(AddressOf conn_sync), Nothing)
+            Client.GetStream().BeginRead(buffer, 0, 255, New AsyncCallback(AddressOf OnRead), Nothing)
         Catch ex As Exception
             result = 0
-            is_open = False
-            s_output = ex.Message
+            running = False
+            output = ex.Message
             Me.SaveSession()
-            Threading.Interlocked.Increment(C)
+            Threading.Interlocked.Increment(SessionCount)
         End Try
     End Sub
-    Private Sub conn_sync(r As IAsyncResult)
+    Private Sub OnRead(r As IAsyncResult)
         Try
             Dim readCount As Integer = Client.GetStream().EndRead(r)
             If readCount < 1 Then
                 ParseOutput()
                 ExtractSummary()
                 Client.Close()
-                If lst.Count > 0 Then
+                If records.Count > 0 Then
                     result = 1
                     ExecuteRecords()
                 Else : result = 0
                 End If
                 Me.SaveSession()
-                is_open = False
-                Threading.Interlocked.Increment(C)
+                running = False
+                Threading.Interlocked.Increment(SessionCount)
                 Return
             End If
-            Dim s As String = System.Text.Encoding.ASCII.GetString(sbr, 0, readCount)
-            s_output += s
-            Me.conn_sync(s)
-            If login_c > 3 Then
+            Dim s As String = System.Text.Encoding.ASCII.GetString(buffer, 0, readCount)
+            output += s
+            Me.Reply(s)
+            If loginPrompts > 3 Then
                 Me.SaveSession()
-                Threading.Interlocked.Increment(C)
+                Threading.Interlocked.Increment(SessionCount)
                 Return
             End If
-            Client.GetStream().BeginRead(sbr, 0, 255, New AsyncCallback(AddressOf conn_sync), Nothing)
+            Client.GetStream().BeginRead(buffer, 0, 255, New AsyncCallback(AddressOf OnRead), Nothing)
         Catch ex As Exception
             MsgBox(Loc.GetReadStr & ex.Message)
-            is_open = False
+            running = False
             result = 0
             Disconnect()
             Me.SaveSession()
-            Threading.Interlocked.Increment(C)
+            Threading.Interlocked.Increment(SessionCount)
         End Try
     End Sub
-    Private Sub conn_sync(s As String)
-        If InStr(s, "#", CompareMethod.Binary) And sW_prmt = String.Empty Then
-            sW_prmt = Trim(System.Text.RegularExpressions.Regex.Replace(s, "[^\w\p{P}~`<>\^\*+=|\\(){}]", String.Empty))
-            sW_prmt = Mid(sW_prmt, 1, InStr(sW_prmt, "#", CompareMethod.Binary) - 1)
+    Private Sub Reply(s As String)
+        If InStr(s, "#", CompareMethod.Binary) And prompt = String.Empty Then
+            prompt = Trim(System.Text.RegularExpressions.Regex.Replace(s, "[^\w\p{P}~`<>\^\*+=|\\(){}]", String.Empty))
+            prompt = Mid(prompt, 1, InStr(prompt, "#", CompareMethod.Binary) - 1)
         End If
-        If InStr(s, ">", CompareMethod.Binary) And sW_prmt = String.Empty Then
-            sW_prmt = Trim(System.Text.RegularExpressions.Regex.Replace(s, "[^\w\p{P}~`<>\^\*+=|\\(){}]", String.Empty))
-            sW_prmt = Mid(sW_prmt, 1, InStr(sW_prmt, ">", CompareMethod.Binary) - 1)
+        If InStr(s, ">", CompareMethod.Binary) And prompt = String.Empty Then
+            prompt = Trim(System.Text.RegularExpressions.Regex.Replace(s, "[^\w\p{P}~`<>\^\*+=|\\(){}]", String.Empty))
+            prompt = Mid(prompt, 1, InStr(prompt, ">", CompareMethod.Binary) - 1)
         End If
         If InStr(s.ToUpper, "NAME:", CompareMethod.Binary) Then
-            login_c += 1
-            Me.WriteLine(login)
-            If login_c > 3 Then
-                s_output += "Превышен лимит попыток подключения с паролем: "
+            loginPrompts += 1
+            Me.WriteLine(userName)
+            If loginPrompts > 3 Then
+                output += "Превышен лимит попыток подключения с паролем: "
                 Disconnect()
-                is_open = False
+                running = False
                 Return
             End If
             Return
         End If
         If InStr(s.ToUpper, "PASSWORD:", CompareMethod.Binary) Then
-            Me.WriteLine(PortMonitor.Retrieve(passwd))
+            Me.WriteLine(PortMonitor.Retrieve(password))
             Me.WriteLine("terminal length 0")
             Me.WriteLine("show logging")
             Me.WriteLine(vbLf)
@@ -107,68 +107,68 @@ Public NotInheritable Class TelnetSession
         End If
     End Sub
     Private Sub WriteLine(s As String)
-        Dim W As New StreamWriter(Client.GetStream())
-        W.Write(s + vbLf)
-        W.Flush()
+        Dim writer As New StreamWriter(Client.GetStream())
+        writer.Write(s + vbLf)
+        writer.Flush()
         Return
     End Sub
     Public Sub ParseOutput()
         Dim lines() As String, line As String, FoundEnd As Boolean, buf As String = String.Empty
         FoundEnd = False
-        lines = s_output.Split(vbCrLf)
+        lines = output.Split(vbCrLf)
         For Each line In lines
             If (InStr(line, "end-ap-dhcp-mapping", CompareMethod.Binary) Or InStr(line, "%ACCESS-6-RELOAD:", CompareMethod.Binary)) Then
                 FoundEnd = True
                 If buf.Length > 0 Then
                     If InStr(buf, "end-ap-dhcp-mapping", CompareMethod.Binary) Then
-                        s_count += 1
-                        succefull_c += 1
+                        recordCount += 1
+                        okCount += 1
                     End If
                     If InStr(buf, "%ACCESS-6-RELOAD:", CompareMethod.Binary) Then
-                        s_count += 1
-                        UnSuccefull_c += 1
+                        recordCount += 1
+                        failedCount += 1
                     End If
-                    lst.Add(New TrackRecord(sstamp, buf))
+                    records.Add(New TrackRecord(switchId, buf))
                 End If
                 buf = line
-            ElseIf FoundEnd AndAlso Not (line = vbLf + sW_prmt + "#" Or line = vbLf + sW_prmt + ">") Then
+            ElseIf FoundEnd AndAlso Not (line = vbLf + prompt + "#" Or line = vbLf + prompt + ">") Then
                 buf += line
             End If
-            If FoundEnd And (line = vbLf + sW_prmt + "#" Or line = vbLf + sW_prmt + ">") Then
+            If FoundEnd And (line = vbLf + prompt + "#" Or line = vbLf + prompt + ">") Then
                 If InStr(buf, "end-ap-dhcp-mapping", CompareMethod.Binary) Then
-                    s_count += 1
-                    succefull_c += 1
+                    recordCount += 1
+                    okCount += 1
                 End If
                 If InStr(buf, "%ACCESS-6-RELOAD:", CompareMethod.Binary) Then
-                    s_count += 1
-                    UnSuccefull_c += 1
+                    recordCount += 1
+                    failedCount += 1
                 End If
-                lst.Add(New TrackRecord(sstamp, buf))
+                records.Add(New TrackRecord(switchId, buf))
                 Exit For
             End If
         Next
     End Sub
     Public Sub ExtractSummary()
-        Dim lines() As String, line As String, StartFounded As Boolean
-        StartFounded = False
-        lines = s_output.Split(vbCrLf)
+        Dim lines() As String, line As String, StartFound As Boolean
+        StartFound = False
+        lines = output.Split(vbCrLf)
         For Each line In lines
             If InStr(line, "show version | include reload") Then
-                StartFounded = True
+                StartFound = True
             End If
-            If StartFounded Then
-                res_str += line
+            If StartFound Then
+                version += line
             End If
         Next
-        If InStr(res_str, "#") Or res_str = Nothing Then
-            res_str = "Ошибка получения версии ОС! НЕ найдено начало строки при отправке комманды! #"
+        If InStr(version, "#") Or version = Nothing Then
+            version = "Ошибка получения версии ОС! НЕ найдено начало строки при отправке комманды! #"
         Else
-            res_str = Mid(res_str, InStr(res_str, "show version | include reload") + Len("show version | include reload"))
-            Dim sps() As String = res_str.Split(vbLf)
-            res_str = String.Empty
+            version = Mid(version, InStr(version, "show version | include reload") + Len("show version | include reload"))
+            Dim versionLines() As String = version.Split(vbLf)
+            version = String.Empty
             Dim i As Integer
-            For i = 0 To sps.Length - 3
-                res_str += sps(i) & vbCrLf
+            For i = 0 To versionLines.Length - 3
+                version += versionLines(i) & vbCrLf
             Next
         End If
     End Sub
@@ -177,29 +177,29 @@ Public NotInheritable Class TelnetSession
         Return
     End Sub
     Public Sub ExecuteRecords()
-        is_open = True
+        running = True
         Try
-            Dim itm As TrackRecord
-            For Each itm In lst
-                Dim qr As New SqlRunner(itm.ToDelimited(), False)
-                qr.Execute()
+            Dim record As TrackRecord
+            For Each record In records
+                Dim runner As New SqlRunner(record.ToDelimited(), False)
+                runner.Execute()
             Next
         Catch ex As Exception
             MsgBox(Loc.GetCmdChangeEx() & ex.Message)
         Finally
-            is_open = False
+            running = False
         End Try
     End Sub
     Public Sub SaveSession()
-        is_open = True
+        running = True
         Try
-            Dim S_temp As String = Loc.GetInsertCmd() & sstamp & Loc.GetLogDevice() & print2sql(sW_prmt) & Loc.GetLogFirm() & print2sql(s_output) & Loc.GetLogFirm() & print2sql(res_str) & Loc.GetLogFirm() & result & Loc.GetLogTotlDevCmd() & s_count & Loc.GetLogOkTotal() & succefull_c & Loc.GetLogOkTotal() & UnSuccefull_c & Loc.GetLogOkTotal() & Now.Ticks & "');"
-            Dim qr As New SqlRunner(S_temp, False)
-            qr.Execute()
+            Dim sql As String = Loc.GetInsertCmd() & switchId & Loc.NextValue & print2sql(prompt) & Loc.NextValue & print2sql(output) & Loc.NextValue & print2sql(version) & Loc.NextValue & result & Loc.NextValue & recordCount & Loc.NextValue & okCount & Loc.NextValue & failedCount & Loc.NextValue & Now.Ticks & "');"
+            Dim runner As New SqlRunner(sql, False)
+            runner.Execute()
         Catch ex As Exception
             MsgBox(Loc.GetConSwOutEx() & ex.Message)
         Finally
-            is_open = False
+            running = False
         End Try
     End Sub
 End Class
