@@ -131,7 +131,7 @@ Module AppPaths
 
     ''' <summary>Text between start and finish of line, each a 1-based position or a marker: the text
     ''' begins after a start marker and ends before a finish marker. Empty when a marker is missing.</summary>
-    Public Function ae(ByVal line As String, ByVal start As Object, ByVal finish As Object) As String
+    Public Function TextBetween(ByVal line As String, ByVal start As Object, ByVal finish As Object) As String
         Dim first, last As Integer
         If TypeOf start Is String Then
             first = InStr(line, CStr(start))
@@ -149,14 +149,9 @@ Module AppPaths
         Return Mid(line, first, Math.Max(last - first + 1, 0))
     End Function
 
-    ''' <summary>The number between two markers.</summary>
-    Public Function pj(ByVal line As String, ByVal start As Object, ByVal finish As Object) As Long
-        Return CLng(Val(ae(line, start, finish)))
-    End Function
-
-    ''' <summary>The number from a position up to a marker.</summary>
-    Public Function pl(ByVal line As String, ByVal start As Object, ByVal finish As Object) As Long
-        Return pj(line, start, finish)
+    ''' <summary>The number between start and finish, as TextBetween takes them.</summary>
+    Public Function NumberBetween(ByVal line As String, ByVal start As Object, ByVal finish As Object) As Long
+        Return CLng(Val(TextBetween(line, start, finish)))
     End Function
 #End Region
 

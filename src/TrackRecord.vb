@@ -128,13 +128,13 @@ Public NotInheritable Class TrackRecord
 
                 m_interfaceType = StringResources.GetString(-1148889779)
 
-                ' Both state fields use the same marker string, passed to ae once as the end
+                ' Both state fields use the same marker string, passed to TextBetween once as the end
                 ' argument and once as the start argument, and the same pair of result strings.
                 ' The text is uppercased before the search, so the sought string only matches if
                 ' it is stored in uppercase.
-                If InStr(AppPaths.ae(Line, 1, StringResources.GetString(-1148899077)).ToUpper, StringResources.GetString(-1148897161)) <> 0 Then m_interfaceUp = StringResources.GetString(-1148889690) Else m_interfaceUp = StringResources.GetString(-1148889697)
+                If InStr(AppPaths.TextBetween(Line, 1, StringResources.GetString(-1148899077)).ToUpper, StringResources.GetString(-1148897161)) <> 0 Then m_interfaceUp = StringResources.GetString(-1148889690) Else m_interfaceUp = StringResources.GetString(-1148889697)
 
-                If InStr(AppPaths.ae(Line, StringResources.GetString(-1148899077), Line.Length).ToUpper, StringResources.GetString(-1148897161)) <> 0 Then m_protocolUp = StringResources.GetString(-1148889690) Else m_protocolUp = StringResources.GetString(-1148889697)
+                If InStr(AppPaths.TextBetween(Line, StringResources.GetString(-1148899077), Line.Length).ToUpper, StringResources.GetString(-1148897161)) <> 0 Then m_protocolUp = StringResources.GetString(-1148889690) Else m_protocolUp = StringResources.GetString(-1148889697)
 
             End If
 
@@ -147,9 +147,9 @@ Public NotInheritable Class TrackRecord
 
                 m_interfaceType = StringResources.GetString(-1148889718)
 
-                If InStr(AppPaths.ae(Line, 1, StringResources.GetString(-1148899077)).ToUpper, StringResources.GetString(-1148897161)) <> 0 Then m_interfaceUp = StringResources.GetString(-1148889690) Else m_interfaceUp = StringResources.GetString(-1148889697)
+                If InStr(AppPaths.TextBetween(Line, 1, StringResources.GetString(-1148899077)).ToUpper, StringResources.GetString(-1148897161)) <> 0 Then m_interfaceUp = StringResources.GetString(-1148889690) Else m_interfaceUp = StringResources.GetString(-1148889697)
 
-                If InStr(AppPaths.ae(Line, StringResources.GetString(-1148899077), Line.Length).ToUpper, StringResources.GetString(-1148897161)) <> 0 Then m_protocolUp = StringResources.GetString(-1148889690) Else m_protocolUp = StringResources.GetString(-1148889697)
+                If InStr(AppPaths.TextBetween(Line, StringResources.GetString(-1148899077), Line.Length).ToUpper, StringResources.GetString(-1148897161)) <> 0 Then m_protocolUp = StringResources.GetString(-1148889690) Else m_protocolUp = StringResources.GetString(-1148889697)
 
             End If
 
@@ -180,29 +180,29 @@ Public NotInheritable Class TrackRecord
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148884420)) <> 0 Then
-                m_mtu = AppPaths.pj(Line, StringResources.GetString(-1148884438), StringResources.GetString(-1148884442))
-                ' m_bandwidth is Integer while its neighbours are Long. If pj returns a value
+                m_mtu = AppPaths.NumberBetween(Line, StringResources.GetString(-1148884438), StringResources.GetString(-1148884442))
+                ' m_bandwidth is Integer while its neighbours are Long. If NumberBetween returns a value
                 ' above 2,147,483,647, CInt throws OverflowException.
-                m_bandwidth = CInt(AppPaths.pj(Line, StringResources.GetString(-1148884461), StringResources.GetString(-1148884466)))
-                m_delay = AppPaths.pj(Line, StringResources.GetString(-1148884358), StringResources.GetString(-1148884362))
+                m_bandwidth = CInt(AppPaths.NumberBetween(Line, StringResources.GetString(-1148884461), StringResources.GetString(-1148884466)))
+                m_delay = AppPaths.NumberBetween(Line, StringResources.GetString(-1148884358), StringResources.GetString(-1148884362))
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148884382)) <> 0 Then
-                m_reliability = CInt(Val(AppPaths.pj(Line, StringResources.GetString(-1148884400), StringResources.GetString(-1148884409))))
-                m_txLoad = AppPaths.pj(Line, StringResources.GetString(-1148884298), StringResources.GetString(-1148884320))
-                m_rxLoad = AppPaths.pj(Line, StringResources.GetString(-1148884333), StringResources.GetString(-1148884339))
+                m_reliability = CInt(AppPaths.NumberBetween(Line, StringResources.GetString(-1148884400), StringResources.GetString(-1148884409)))
+                m_txLoad = AppPaths.NumberBetween(Line, StringResources.GetString(-1148884298), StringResources.GetString(-1148884320))
+                m_rxLoad = AppPaths.NumberBetween(Line, StringResources.GetString(-1148884333), StringResources.GetString(-1148884339))
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148884232)) <> 0 Then
-                m_encapsulation = AppPaths.ae(Line, StringResources.GetString(-1148884244), StringResources.GetString(-1148884271))
-                m_loopback = AppPaths.ae(Line, StringResources.GetString(-1148884286), Line.Length)
+                m_encapsulation = AppPaths.TextBetween(Line, StringResources.GetString(-1148884244), StringResources.GetString(-1148884271))
+                m_loopback = AppPaths.TextBetween(Line, StringResources.GetString(-1148884286), Line.Length)
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148884174)) <> 0 Then
-                m_keepalive = AppPaths.ae(Line, StringResources.GetString(-1148884190), Line.Length)
+                m_keepalive = AppPaths.TextBetween(Line, StringResources.GetString(-1148884190), Line.Length)
 
             End If
 
@@ -263,22 +263,22 @@ Public NotInheritable Class TrackRecord
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148884905)) <> 0 Then
-                m_arpType = Trim(AppPaths.ae(Line, StringResources.GetString(-1148884921), StringResources.GetString(-1148884812)))
-                m_arpTimeout = Trim(AppPaths.ae(Line, StringResources.GetString(-1148884827), Line.Length))
+                m_arpType = Trim(AppPaths.TextBetween(Line, StringResources.GetString(-1148884921), StringResources.GetString(-1148884812)))
+                m_arpTimeout = Trim(AppPaths.TextBetween(Line, StringResources.GetString(-1148884827), Line.Length))
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148884856)) <> 0 Then
                 ' Durations are stored in minutes as returned by ParseDuration. Long.MaxValue is
                 ' its sentinel, and FormatDuration depends on that exact value.
-                m_lastInput = ParseDuration(AppPaths.ae(Line, StringResources.GetString(-1148884743), StringResources.GetString(-1148884753)))
-                m_lastOutput = ParseDuration(AppPaths.ae(Line, StringResources.GetString(-1148884770), StringResources.GetString(-1148884786)))
-                m_outputHang = ParseDuration(AppPaths.ae(Line, StringResources.GetString(-1148884686), Line.Length))
+                m_lastInput = ParseDuration(AppPaths.TextBetween(Line, StringResources.GetString(-1148884743), StringResources.GetString(-1148884753)))
+                m_lastOutput = ParseDuration(AppPaths.TextBetween(Line, StringResources.GetString(-1148884770), StringResources.GetString(-1148884786)))
+                m_outputHang = ParseDuration(AppPaths.TextBetween(Line, StringResources.GetString(-1148884686), Line.Length))
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148884703)) <> 0 Then
-                m_lastClearing = ParseDuration(AppPaths.ae(Line, StringResources.GetString(-1148884715), Line.Length))
+                m_lastClearing = ParseDuration(AppPaths.TextBetween(Line, StringResources.GetString(-1148884715), Line.Length))
 
             End If
 
@@ -287,124 +287,124 @@ Public NotInheritable Class TrackRecord
                 ' 0/75/0/0 gives size 0, max 75, drops 0 and flushes 0. Fewer parts throw
                 ' IndexOutOfRangeException, and a non-numeric part makes CLng throw
                 ' InvalidCastException.
-                Dim splits As String() = AppPaths.ae(Line, StringResources.GetString(-1148884632), StringResources.GetString(-1148884646)).Split("/"c)
+                Dim splits As String() = AppPaths.TextBetween(Line, StringResources.GetString(-1148884632), StringResources.GetString(-1148884646)).Split("/"c)
                 m_inputQueueSize = CLng(splits(0))
                 m_inputQueueMax = CLng(splits(1))
                 m_inputQueueDrops = CLng(splits(2))
                 m_inputQueueFlushes = CLng(splits(3))
-                m_totalOutputDrops = CLng(AppPaths.ae(Line, StringResources.GetString(-1148884649), Line.Length))
+                m_totalOutputDrops = CLng(AppPaths.TextBetween(Line, StringResources.GetString(-1148884649), Line.Length))
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148884671)) <> 0 Then
-                m_queueingStrategy = AppPaths.ae(Line, StringResources.GetString(-1148884562), Line.Length)
+                m_queueingStrategy = AppPaths.TextBetween(Line, StringResources.GetString(-1148884562), Line.Length)
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148884588)) <> 0 Then
                 ' Uses the same start and end strings as the input queue line. At least two '/'
                 ' parts are required, and any further parts are ignored.
-                Dim splits As String() = AppPaths.ae(Line, StringResources.GetString(-1148884632), StringResources.GetString(-1148884646)).Split("/"c)
+                Dim splits As String() = AppPaths.TextBetween(Line, StringResources.GetString(-1148884632), StringResources.GetString(-1148884646)).Split("/"c)
                 m_outputQueueSize = CLng(splits(0))
                 m_outputQueueMax = CLng(splits(1))
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148884488)) <> 0 Then
-                m_inputRateBits = AppPaths.pj(Line, StringResources.GetString(-1148884506), StringResources.GetString(-1148884531))
-                m_inputRatePackets = AppPaths.pj(Line, StringResources.GetString(-1148883395), StringResources.GetString(-1148883414))
+                m_inputRateBits = AppPaths.NumberBetween(Line, StringResources.GetString(-1148884506), StringResources.GetString(-1148884531))
+                m_inputRatePackets = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883395), StringResources.GetString(-1148883414))
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148883431)) <> 0 Then
                 ' Input and output rates share the packets markers and the bits end marker, so
                 ' changing one changes how both lines are read.
-                m_outputRateBits = AppPaths.pj(Line, StringResources.GetString(-1148883452), StringResources.GetString(-1148884531))
-                m_outputRatePackets = AppPaths.pj(Line, StringResources.GetString(-1148883395), StringResources.GetString(-1148883414))
+                m_outputRateBits = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883452), StringResources.GetString(-1148884531))
+                m_outputRatePackets = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883395), StringResources.GetString(-1148883414))
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148883360)) <> 0 Then
-                m_packetsInput = AppPaths.pl(Line, 1, StringResources.GetString(-1148883372))
-                m_bytesInput = AppPaths.pj(Line, StringResources.GetString(-1148883395), StringResources.GetString(-1148883272))
-                m_noBuffer = AppPaths.pj(Line, StringResources.GetString(-1148883275), StringResources.GetString(-1148883289))
+                m_packetsInput = AppPaths.NumberBetween(Line, 1, StringResources.GetString(-1148883372))
+                m_bytesInput = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883395), StringResources.GetString(-1148883272))
+                m_noBuffer = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883275), StringResources.GetString(-1148883289))
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148883308)) <> 0 Then
-                m_broadcasts = AppPaths.pj(Line, StringResources.GetString(-1148883323), StringResources.GetString(-1148883211))
-                m_receivedMulticasts = AppPaths.pj(Line, StringResources.GetString(-1148883238), StringResources.GetString(-1148883255))
+                m_broadcasts = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883323), StringResources.GetString(-1148883211))
+                m_receivedMulticasts = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883238), StringResources.GetString(-1148883255))
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148883138)) <> 0 Then
                 ' A line holding both this key and the broadcasts key has already filled
                 ' broadcasts and multicasts in the block above. On such a line, runts are read
-                ' with pj after a start marker instead of with pl and 1.
+                ' after a start marker instead of from position 1.
                 If InStr(Line.ToUpper, StringResources.GetString(-1148883308)) <> 0 Then
-                    m_runts = AppPaths.pj(Line, StringResources.GetString(-1148883158), StringResources.GetString(-1148883175))
-                    m_giants = AppPaths.pj(Line, StringResources.GetString(-1148883190), StringResources.GetString(-1148883196))
-                    m_throttles = AppPaths.pj(Line, StringResources.GetString(-1148883082), StringResources.GetString(-1148883103))
+                    m_runts = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883158), StringResources.GetString(-1148883175))
+                    m_giants = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883190), StringResources.GetString(-1148883196))
+                    m_throttles = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883082), StringResources.GetString(-1148883103))
                 Else
-                    m_runts = AppPaths.pl(Line, 1, StringResources.GetString(-1148883175))
-                    m_giants = AppPaths.pj(Line, StringResources.GetString(-1148883190), StringResources.GetString(-1148883196))
-                    m_throttles = AppPaths.pj(Line, StringResources.GetString(-1148883082), StringResources.GetString(-1148883103))
+                    m_runts = AppPaths.NumberBetween(Line, 1, StringResources.GetString(-1148883175))
+                    m_giants = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883190), StringResources.GetString(-1148883196))
+                    m_throttles = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883082), StringResources.GetString(-1148883103))
                 End If
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148883114)) <> 0 Then
-                m_inputErrors = AppPaths.pl(Line, 1, StringResources.GetString(-1148883136))
-                m_crc = AppPaths.pj(Line, StringResources.GetString(-1148883017), StringResources.GetString(-1148883034))
-                m_frame = AppPaths.pj(Line, StringResources.GetString(-1148883043), StringResources.GetString(-1148883063))
-                m_overrun = AppPaths.pj(Line, StringResources.GetString(-1148882950), StringResources.GetString(-1148882956))
-                m_ignored = AppPaths.pj(Line, StringResources.GetString(-1148882969), StringResources.GetString(-1148882985))
+                m_inputErrors = AppPaths.NumberBetween(Line, 1, StringResources.GetString(-1148883136))
+                m_crc = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883017), StringResources.GetString(-1148883034))
+                m_frame = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883043), StringResources.GetString(-1148883063))
+                m_overrun = AppPaths.NumberBetween(Line, StringResources.GetString(-1148882950), StringResources.GetString(-1148882956))
+                m_ignored = AppPaths.NumberBetween(Line, StringResources.GetString(-1148882969), StringResources.GetString(-1148882985))
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148883002)) <> 0 Then
-                m_watchdog = AppPaths.pl(Line, 1, StringResources.GetString(-1148883919))
-                m_multicast = AppPaths.pj(Line, StringResources.GetString(-1148883930), StringResources.GetString(-1148883255))
-                m_pauseInput = AppPaths.pj(Line, StringResources.GetString(-1148883945), StringResources.GetString(-1148883963))
+                m_watchdog = AppPaths.NumberBetween(Line, 1, StringResources.GetString(-1148883919))
+                m_multicast = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883930), StringResources.GetString(-1148883255))
+                m_pauseInput = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883945), StringResources.GetString(-1148883963))
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148883850)) <> 0 Then
-                m_dribble = AppPaths.pl(Line, 1, StringResources.GetString(-1148883872))
+                m_dribble = AppPaths.NumberBetween(Line, 1, StringResources.GetString(-1148883872))
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148883883)) <> 0 Then
-                m_packetsOutput = AppPaths.pl(Line, 1, StringResources.GetString(-1148883899))
-                m_bytesOutput = AppPaths.pj(Line, StringResources.GetString(-1148883793), StringResources.GetString(-1148883818))
-                m_underruns = AppPaths.pj(Line, StringResources.GetString(-1148883275), StringResources.GetString(-1148883840))
+                m_packetsOutput = AppPaths.NumberBetween(Line, 1, StringResources.GetString(-1148883899))
+                m_bytesOutput = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883793), StringResources.GetString(-1148883818))
+                m_underruns = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883275), StringResources.GetString(-1148883840))
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148883727)) <> 0 Then
-                m_outputErrors = AppPaths.pl(Line, 1, StringResources.GetString(-1148883742))
-                m_collisions = AppPaths.pj(Line, StringResources.GetString(-1148883017), StringResources.GetString(-1148883756))
-                m_interfaceResets = AppPaths.pj(Line, StringResources.GetString(-1148883653), StringResources.GetString(-1148883666))
+                m_outputErrors = AppPaths.NumberBetween(Line, 1, StringResources.GetString(-1148883742))
+                m_collisions = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883017), StringResources.GetString(-1148883756))
+                m_interfaceResets = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883653), StringResources.GetString(-1148883666))
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148883681)) <> 0 Then
-                m_babbles = AppPaths.pl(Line, 1, StringResources.GetString(-1148883703))
-                m_lateCollisions = AppPaths.pj(Line, StringResources.GetString(-1148883591), StringResources.GetString(-1148883607))
-                m_deferred = AppPaths.pj(Line, StringResources.GetString(-1148883632), StringResources.GetString(-1148883525))
+                m_babbles = AppPaths.NumberBetween(Line, 1, StringResources.GetString(-1148883703))
+                m_lateCollisions = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883591), StringResources.GetString(-1148883607))
+                m_deferred = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883632), StringResources.GetString(-1148883525))
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148883541)) <> 0 Then
-                m_lostCarrier = AppPaths.pl(Line, 1, StringResources.GetString(-1148883547))
-                m_noCarrier = AppPaths.pj(Line, StringResources.GetString(-1148883570), StringResources.GetString(-1148883469))
-                m_pauseOutput = AppPaths.pj(Line, StringResources.GetString(-1148883487), StringResources.GetString(-1148883500))
+                m_lostCarrier = AppPaths.NumberBetween(Line, 1, StringResources.GetString(-1148883547))
+                m_noCarrier = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883570), StringResources.GetString(-1148883469))
+                m_pauseOutput = AppPaths.NumberBetween(Line, StringResources.GetString(-1148883487), StringResources.GetString(-1148883500))
 
             End If
 
             If InStr(Line.ToUpper, StringResources.GetString(-1148886472)) <> 0 Then
-                m_outputBufferFailures = AppPaths.pl(Line, 1, StringResources.GetString(-1148886485))
-                m_outputBuffersSwapped = AppPaths.pj(Line, StringResources.GetString(-1148886518), StringResources.GetString(-1148886411))
+                m_outputBufferFailures = AppPaths.NumberBetween(Line, 1, StringResources.GetString(-1148886485))
+                m_outputBuffersSwapped = AppPaths.NumberBetween(Line, StringResources.GetString(-1148886518), StringResources.GetString(-1148886411))
 
             End If
 

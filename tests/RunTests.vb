@@ -132,14 +132,14 @@ Public Class RunTests
     <Fact>
     Public Sub TextBetweenPositionsAndMarkersAndTheNumbersInIt()
         Dim line As String = "  MTU 1500 bytes, BW 100000 Kbit, DLY 10 usec,"
-        Assert.Equal("MTU 1500", AppPaths.ae(line, 3, 10))
-        Assert.Equal("1500", AppPaths.ae(line, "MTU ", " bytes"))
-        Assert.Equal(" DLY 10 usec,", AppPaths.ae(line, "Kbit,", line.Length))
-        Assert.Equal("", AppPaths.ae(line, "MRU ", " bytes"))
-        Assert.Equal("", AppPaths.ae(line, "MTU ", " octets"))
-        Assert.Equal(100000L, AppPaths.pj(line, "BW ", " Kbit"))
-        Assert.Equal(0L, AppPaths.pj(line, "BW ", " Mbit"))
-        Assert.Equal(5L, AppPaths.pl("     5 packets input, 320 bytes", 1, " packets"))
+        Assert.Equal("MTU 1500", AppPaths.TextBetween(line, 3, 10))
+        Assert.Equal("1500", AppPaths.TextBetween(line, "MTU ", " bytes"))
+        Assert.Equal(" DLY 10 usec,", AppPaths.TextBetween(line, "Kbit,", line.Length))
+        Assert.Equal("", AppPaths.TextBetween(line, "MRU ", " bytes"))
+        Assert.Equal("", AppPaths.TextBetween(line, "MTU ", " octets"))
+        Assert.Equal(100000L, AppPaths.NumberBetween(line, "BW ", " Kbit"))
+        Assert.Equal(0L, AppPaths.NumberBetween(line, "BW ", " Mbit"))
+        Assert.Equal(5L, AppPaths.NumberBetween("     5 packets input, 320 bytes", 1, " packets"))
     End Sub
 End Class
 
