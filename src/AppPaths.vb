@@ -2,9 +2,9 @@ Imports System.Data.SQLite
 Imports System.IO
 
 Module AppPaths
-    Public DataFolder As String
-    Public ScratchFolder As String
-    Public StateFolder As String
+    Public AppName As String
+    Public DatabaseFile As String
+    Public HelpFile As String
     Public NotInheritable Class EmptyMarker
     End Class
 
@@ -14,12 +14,12 @@ Module AppPaths
 #Region "Database and settings"
     ''' <summary>The folder saved for the program (SetGlobals saves it), else defaultFolder; it ends with a separator.</summary>
     Public Function GetRegSettingValue(ByVal defaultFolder As String) As String
-        Return GetSetting(DataFolder, "Settings", "Folder", defaultFolder).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
+        Return GetSetting(AppName, "Settings", "Folder", defaultFolder).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
     End Function
 
     ''' <summary>Saves the folder of the open database for the program's next start.</summary>
     Public Sub SetGlobals()
-        SaveSetting(DataFolder, "Settings", "Folder", Path.GetDirectoryName(ScratchFolder))
+        SaveSetting(AppName, "Settings", "Folder", Path.GetDirectoryName(DatabaseFile))
     End Sub
 
     ''' <summary>Makes a new database at target from the template swtchwctl.sql that ships beside the program.</summary>

@@ -9,13 +9,13 @@ Public Class FrmMain
     Private Sub FrmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'INITIALIZE GLOBAL VARIABLES
-        AppPaths.DataFolder = Path.GetFileNameWithoutExtension(Application.ExecutablePath)
-        AppPaths.ScratchFolder = AppPaths.GetRegSettingValue(Path.GetDirectoryName(Application.ExecutablePath)) & AppPaths.DataFolder & StringResources.GetString(-1148908446)
-        AppPaths.StateFolder = AppPaths.GetRegSettingValue(Path.GetDirectoryName(Application.ExecutablePath)) & StringResources.GetString(-1148908456)
+        AppPaths.AppName = Path.GetFileNameWithoutExtension(Application.ExecutablePath)
+        AppPaths.DatabaseFile = AppPaths.GetRegSettingValue(Path.GetDirectoryName(Application.ExecutablePath)) & AppPaths.AppName & StringResources.GetString(-1148908446)
+        AppPaths.HelpFile = AppPaths.GetRegSettingValue(Path.GetDirectoryName(Application.ExecutablePath)) & StringResources.GetString(-1148908456)
 
         'INITIALIZE CONTROL PROPERTIES
         RegisterMenuItem.Text = AppPaths.GetLangString(StringResources.GetString(-1148908478))   'TRANSLATE
-        AppHelpProvider.HelpNamespace = AppPaths.StateFolder
+        AppHelpProvider.HelpNamespace = AppPaths.HelpFile
 
         'CONFIRM THAT REQUIRED ASSEMBLIES EXIST
         Try 'TO LOAD SQLITE ASSEMBLY
@@ -26,17 +26,17 @@ Public Class FrmMain
         End Try
 
         'CONFIRM THAT DATABASE EXISTS
-        Dim FileInfoMain As IO.FileInfo = New FileInfo(AppPaths.ScratchFolder)
+        Dim FileInfoMain As IO.FileInfo = New FileInfo(AppPaths.DatabaseFile)
         If Not FileInfoMain.Exists Then
 
             'ASK IF USER WOULD LIKE TO CREATE NEW DATABASE
-            If MsgBox(StringResources.GetString(-1148908165) & AppPaths.ScratchFolder & StringResources.GetString(-1148908200), MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.No Then
+            If MsgBox(StringResources.GetString(-1148908165) & AppPaths.DatabaseFile & StringResources.GetString(-1148908200), MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.No Then
                 Environment.Exit(-1)
 
                 'CREATE FILE BY COPYING SQLITE TEMPLATE FILE TO DB FILE NAME
             Else
                 SqlRunner.OpenDatabase()
-                AppPaths.FileCopy(AppPaths.ScratchFolder)
+                AppPaths.FileCopy(AppPaths.DatabaseFile)
                 SqlRunner.CloseDatabase()
             End If
         End If
@@ -171,10 +171,10 @@ Public Class FrmMain
 
     'CONTENTS MENU CLICK
     Private Sub ContentsMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ContentsMenuItem.Click
-        If System.IO.File.Exists(AppPaths.StateFolder) Then
+        If System.IO.File.Exists(AppPaths.HelpFile) Then
             Help.ShowHelp(Me, AppHelpProvider.HelpNamespace)
         Else
-            MsgBox(StringResources.GetString(-1148910900) & Path.GetFileName(AppPaths.StateFolder) & StringResources.GetString(-1148910803), MsgBoxStyle.Exclamation)
+            MsgBox(StringResources.GetString(-1148910900) & Path.GetFileName(AppPaths.HelpFile) & StringResources.GetString(-1148910803), MsgBoxStyle.Exclamation)
         End If
     End Sub
 

@@ -17,8 +17,8 @@ Public NotInheritable Class SqlRunner
     End Sub
 
     Public Shared Sub OpenDatabase()
-        Dim connectionString As String = "Data Source=" & AppPaths.ScratchFolder & ";Version=3;New=False;Synchronous=Off;PRAGMA synchronous = Off;PRAGMA journal_mode = Off"
-        If Not File.Exists(AppPaths.ScratchFolder) Then
+        Dim connectionString As String = "Data Source=" & AppPaths.DatabaseFile & ";Version=3;New=False;Synchronous=Off;PRAGMA synchronous = Off;PRAGMA journal_mode = Off"
+        If Not File.Exists(AppPaths.DatabaseFile) Then
             openError = "Невозможно найти БД!!"
             isOpen = False
             Exit Sub

@@ -18,8 +18,8 @@ Friend Module Ui
         SqlRunner.CloseDatabase()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "switchwatch-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
-        AppPaths.ScratchFolder = Path.Combine(folder, "SwitchWatch.db")
-        AppPaths.FileCopy(AppPaths.ScratchFolder)
+        AppPaths.DatabaseFile = Path.Combine(folder, "SwitchWatch.db")
+        AppPaths.FileCopy(AppPaths.DatabaseFile)
         SqlRunner.OpenDatabase()
         Return folder
     End Function
