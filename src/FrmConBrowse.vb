@@ -5,7 +5,7 @@ Public Class FrmConBrowse
     ''' </summary>
     Private SaveHeight As Integer
 
-    Private Sub CLoseTSMI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseMenuItem.Click
+    Private Sub CloseMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseMenuItem.Click
         Me.Close()
     End Sub
 
@@ -16,7 +16,7 @@ Public Class FrmConBrowse
         PortMonitor.LoadSwitches(Me.SwitchSelector)
     End Sub
 
-    Private Sub CBxSwitch_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SwitchSelector.SelectedIndexChanged
+    Private Sub SwitchSelector_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SwitchSelector.SelectedIndexChanged
         'procedure definitions
         Dim SQL As String
         Dim Query As SqlRunner

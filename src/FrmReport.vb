@@ -152,7 +152,7 @@ Public Class FrmReport
         Me.Close()
     End Sub
 
-    Private Sub dbug() Handles BtnSave.Click
+    Private Sub BtnSave_Click() Handles BtnSave.Click
         ' Makes FormClosing write the settings. The none-checked guard still runs first.
         SureToClose = False
         Me.Close()
@@ -213,7 +213,7 @@ Public Class FrmReport
         End If
     End Sub
 
-    Private Sub NumericUpDown1_KeyUp(ByVal sender As Object, _
+    Private Sub NUDReliability_KeyUp(ByVal sender As Object, _
                         ByVal e As System.Windows.Forms.KeyEventArgs) _
                         Handles NUDReliability.KeyUp
         ' The limit for this box is 255, checked here and again in ValueChanged.
@@ -223,7 +223,7 @@ Public Class FrmReport
         End If
     End Sub
 
-    Private Sub NumericUpDown1_KeyDown(ByVal sender As Object, _
+    Private Sub NUDReliability_KeyDown(ByVal sender As Object, _
                         ByVal e As System.Windows.Forms.KeyEventArgs) _
                         Handles NUDReliability.KeyDown
         ' *** THIS WORKAROUND WILL COPE WITH USER USING CURSOR KEYS TO ***
@@ -234,7 +234,7 @@ Public Class FrmReport
         ReliabilityEditing = Convert.ToInt32(NUDReliability.Value)
     End Sub
 
-    Private Sub NumericUpDown1_ValueChanged(ByVal sender As Object, _
+    Private Sub NUDReliability_ValueChanged(ByVal sender As Object, _
                         ByVal e As System.EventArgs) _
                         Handles NUDReliability.ValueChanged
         If NUDReliability.Value > 255 Then
@@ -243,14 +243,14 @@ Public Class FrmReport
         End If
     End Sub
 
-    Private Sub NumericUpDown1_MouseUp(ByVal sender As Object, _
+    Private Sub NUDReliability_MouseUp(ByVal sender As Object, _
                         ByVal e As System.Windows.Forms.MouseEventArgs) _
                         Handles NUDReliability.MouseUp
         ReliabilityEditing = _
               Convert.ToInt32(NUDReliability.Value)
     End Sub
 
-    Private Sub NumericUpDown1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NUDReliability.KeyPress
+    Private Sub NUDReliability_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NUDReliability.KeyPress
         Dim keyChar As Integer = Asc(e.KeyChar)
         Select Case keyChar
             Case 8, 48 To 57
@@ -264,7 +264,7 @@ Public Class FrmReport
         End If
     End Sub
 
-    Private Sub NumericUpDown2_KeyUp(ByVal sender As Object, _
+    Private Sub NUDTXLoad_KeyUp(ByVal sender As Object, _
                         ByVal e As System.Windows.Forms.KeyEventArgs) _
                         Handles NUDTXLoad.KeyUp
         ' TX Load has the same 255 limit and the same restore rule, from TXEditing, as
@@ -275,7 +275,7 @@ Public Class FrmReport
         End If
     End Sub
 
-    Private Sub NumericUpDown2_KeyDown(ByVal sender As Object, _
+    Private Sub NUDTXLoad_KeyDown(ByVal sender As Object, _
                         ByVal e As System.Windows.Forms.KeyEventArgs) _
                         Handles NUDTXLoad.KeyDown
         ' *** THIS WORKAROUND WILL COPE WITH USER USING CURSOR KEYS TO ***
@@ -286,7 +286,7 @@ Public Class FrmReport
         TXEditing = Convert.ToInt32(NUDTXLoad.Value)
     End Sub
 
-    Private Sub NumericUpDown2_ValueChanged(ByVal sender As Object, _
+    Private Sub NUDTXLoad_ValueChanged(ByVal sender As Object, _
                         ByVal e As System.EventArgs) _
                         Handles NUDTXLoad.ValueChanged
         If NUDTXLoad.Value > 255 Then
@@ -295,13 +295,13 @@ Public Class FrmReport
         End If
     End Sub
 
-    Private Sub NumericUpDown2_MouseUp(ByVal sender As Object, _
+    Private Sub NUDTXLoad_MouseUp(ByVal sender As Object, _
                         ByVal e As System.Windows.Forms.MouseEventArgs) _
                         Handles NUDTXLoad.MouseUp
         TXEditing = Convert.ToInt32(NUDTXLoad.Value)
     End Sub
 
-    Private Sub NumericUpDown2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NUDTXLoad.KeyPress
+    Private Sub NUDTXLoad_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NUDTXLoad.KeyPress
         Dim keyChar As Integer = Asc(e.KeyChar)
         Select Case keyChar
             Case 8, 48 To 57
@@ -315,7 +315,7 @@ Public Class FrmReport
         End If
     End Sub
 
-    Private Sub NumericUpDown3_KeyUp(ByVal sender As Object, _
+    Private Sub NUDRXLoad_KeyUp(ByVal sender As Object, _
                     ByVal e As System.Windows.Forms.KeyEventArgs) _
                     Handles NUDRXLoad.KeyUp
         ' RX Load has the same 255 limit and the same restore rule, from RXEditing, as
@@ -326,7 +326,7 @@ Public Class FrmReport
         End If
     End Sub
 
-    Private Sub NumericUpDown3_KeyDown(ByVal sender As Object, _
+    Private Sub NUDRXLoad_KeyDown(ByVal sender As Object, _
                         ByVal e As System.Windows.Forms.KeyEventArgs) _
                         Handles NUDRXLoad.KeyDown
         ' *** THIS WORKAROUND WILL COPE WITH USER USING CURSOR KEYS TO ***
@@ -337,7 +337,7 @@ Public Class FrmReport
         RXEditing = Convert.ToInt32(NUDRXLoad.Value)
     End Sub
 
-    Private Sub NumericUpDown3_ValueChanged(ByVal sender As Object, _
+    Private Sub NUDRXLoad_ValueChanged(ByVal sender As Object, _
                         ByVal e As System.EventArgs) _
                         Handles NUDRXLoad.ValueChanged
         If NUDRXLoad.Value > 255 Then
@@ -346,14 +346,14 @@ Public Class FrmReport
         End If
     End Sub
 
-    Private Sub NumericUpDown3_MouseUp(ByVal sender As Object, _
+    Private Sub NUDRXLoad_MouseUp(ByVal sender As Object, _
                         ByVal e As System.Windows.Forms.MouseEventArgs) _
                         Handles NUDRXLoad.MouseUp
         RXEditing = _
             Convert.ToInt32(NUDRXLoad.Value)
     End Sub
 
-    Private Sub NumericUpDown3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NUDRXLoad.KeyPress
+    Private Sub NUDRXLoad_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NUDRXLoad.KeyPress
         Dim keyChar As Integer = Asc(e.KeyChar)
         Select Case keyChar
             Case 8, 48 To 57
@@ -371,7 +371,7 @@ Public Class FrmReport
     ''' The error and collision boxes get only the digit filter. Their range is left to the
     ''' control's own Maximum.
     ''' </summary>
-    Private Sub NumericUpDown4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NUDIPError.KeyPress
+    Private Sub NUDIPError_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NUDIPError.KeyPress
         Dim keyChar As Integer = Asc(e.KeyChar)
         Select Case keyChar
             Case 8, 48 To 57
@@ -385,7 +385,7 @@ Public Class FrmReport
         End If
     End Sub
 
-    Private Sub NumericUpDown5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NUDOPError.KeyPress
+    Private Sub NUDOPError_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NUDOPError.KeyPress
         Dim keyChar As Integer = Asc(e.KeyChar)
         Select Case keyChar
             Case 8, 48 To 57
@@ -399,7 +399,7 @@ Public Class FrmReport
         End If
     End Sub
 
-    Private Sub NumericUpDown6_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NUDCollision.KeyPress
+    Private Sub NUDCollision_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NUDCollision.KeyPress
         Dim keyChar As Integer = Asc(e.KeyChar)
         Select Case keyChar
             Case 8, 48 To 57
