@@ -31,7 +31,7 @@ Partial Class FrmAbout
         '
         'PBxWelriNor
         '
-        Me.PBxWelriNor.Image = Resources2.pelrotro
+        Me.PBxWelriNor.Image = AppResources.pelrotro
         Me.PBxWelriNor.Location = New System.Drawing.Point(1, 1)
         Me.PBxWelriNor.Name = "PBxWelriNor"
         Me.PBxWelriNor.Size = New System.Drawing.Size(227, 68)

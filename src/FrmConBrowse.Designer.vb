@@ -79,7 +79,7 @@ Partial Class FrmConBrowse
         '
         'CloseMenuItem
         '
-        Me.CloseMenuItem.Image = CType(Resources2._1305843536_Off1, System.Drawing.Image)
+        Me.CloseMenuItem.Image = AppResources._1305843536_Off1
         Me.CloseMenuItem.Name = "CLoseTSMI"
         Me.CloseMenuItem.Size = New System.Drawing.Size(152, 22)
         Me.CloseMenuItem.Text = "Close"

@@ -63,35 +63,35 @@ Partial Class FrmMain
         '
         'SettingsMenuItem
         '
-        Me.SettingsMenuItem.Image = Resources2.rennotix_tools_16x16x32
+        Me.SettingsMenuItem.Image = AppResources.rennotix_tools_16x16x32
         Me.SettingsMenuItem.Name = "SettingsMenuItem"
         Me.SettingsMenuItem.Size = New System.Drawing.Size(191, 22)
         Me.SettingsMenuItem.Text = "Settings"
         '
         'ReportSetupMenuItem
         '
-        Me.ReportSetupMenuItem.Image = Resources2.rennotix_report_16x16x32
+        Me.ReportSetupMenuItem.Image = AppResources.rennotix_report_16x16x32
         Me.ReportSetupMenuItem.Name = "ReportSetupMenuItem"
         Me.ReportSetupMenuItem.Size = New System.Drawing.Size(191, 22)
         Me.ReportSetupMenuItem.Text = "Configure Reports"
         '
         'OpenReportsMenuItem
         '
-        Me.OpenReportsMenuItem.Image = Resources2.rennotix_folder_16x16x32
+        Me.OpenReportsMenuItem.Image = AppResources.rennotix_folder_16x16x32
         Me.OpenReportsMenuItem.Name = "OpenReportsMenuItem"
         Me.OpenReportsMenuItem.Size = New System.Drawing.Size(191, 22)
         Me.OpenReportsMenuItem.Text = "Open Report Archive"
         '
         'ConBrowseMenuItem
         '
-        Me.ConBrowseMenuItem.Image = Resources2.rennotix_contact_16x16x32
+        Me.ConBrowseMenuItem.Image = AppResources.rennotix_contact_16x16x32
         Me.ConBrowseMenuItem.Name = "ConBrowseMenuItem"
         Me.ConBrowseMenuItem.Size = New System.Drawing.Size(191, 22)
         Me.ConBrowseMenuItem.Text = "Browse Contacts"
         '
         'ExitMenuItem
         '
-        Me.ExitMenuItem.Image = Resources2.rennotix_switch_16x16x32
+        Me.ExitMenuItem.Image = AppResources.rennotix_switch_16x16x32
         Me.ExitMenuItem.Name = "ExitMenuItem"
         Me.ExitMenuItem.Size = New System.Drawing.Size(191, 22)
         Me.ExitMenuItem.Text = "Exit"
@@ -105,21 +105,21 @@ Partial Class FrmMain
         '
         'ContentsMenuItem
         '
-        Me.ContentsMenuItem.Image = Resources2.rennotix_help_16x16x32
+        Me.ContentsMenuItem.Image = AppResources.rennotix_help_16x16x32
         Me.ContentsMenuItem.Name = "ContentsMenuItem"
         Me.ContentsMenuItem.Size = New System.Drawing.Size(152, 22)
         Me.ContentsMenuItem.Text = "Contents"
         '
         'RegisterMenuItem
         '
-        Me.RegisterMenuItem.Image = Resources2.rennotix_key_16x16x32
+        Me.RegisterMenuItem.Image = AppResources.rennotix_key_16x16x32
         Me.RegisterMenuItem.Name = "RegisterMenuItem"
         Me.RegisterMenuItem.Size = New System.Drawing.Size(152, 22)
         Me.RegisterMenuItem.Text = "Register Program"
         '
         'AboutMenuItem
         '
-        Me.AboutMenuItem.Image = Resources2.rennotix_about_16x16x32
+        Me.AboutMenuItem.Image = AppResources.rennotix_about_16x16x32
         Me.AboutMenuItem.Name = "AboutMenuItem"
         Me.AboutMenuItem.Size = New System.Drawing.Size(152, 22)
         Me.AboutMenuItem.Text = "About"
@@ -173,7 +173,7 @@ Partial Class FrmMain
         'MainPictureBox
         '
         Me.MainPictureBox.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
-        Me.MainPictureBox.Image = Resources2.header_transactions
+        Me.MainPictureBox.Image = AppResources.header_transactions
         Me.MainPictureBox.Location = New System.Drawing.Point(0, 24)
         Me.MainPictureBox.Name = "MainPictureBox"
         Me.MainPictureBox.Size = New System.Drawing.Size(276, 45)

@@ -199,7 +199,7 @@ Partial Class FrmSettings
         '
         'CloseTSMI
         '
-        Me.CloseTSMI.Image = Resources2.close
+        Me.CloseTSMI.Image = AppResources.close
         Me.CloseTSMI.Name = "CloseTSMI"
         Me.CloseTSMI.Size = New System.Drawing.Size(111, 22)
         Me.CloseTSMI.Text = "&Close"

@@ -5,7 +5,7 @@ Option Explicit On
 <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "4.0.0.0"), _
  Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
  Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
-Friend Module Resources2
+Friend Module AppResources
 
     Private resourceMan As Global.System.Resources.ResourceManager
 
@@ -14,7 +14,7 @@ Friend Module Resources2
     Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
         Get
             If Object.ReferenceEquals(resourceMan, Nothing) Then
-                resourceMan = New Global.System.Resources.ResourceManager("SwitchWatch.Resources2", GetType(Resources2).Assembly)
+                resourceMan = New Global.System.Resources.ResourceManager("SwitchWatch.AppResources", GetType(AppResources).Assembly)
             End If
             Return resourceMan
         End Get
