@@ -19,7 +19,7 @@ Public Class FrmGroup
             Case Is = "UPDATE" 'existing record
                 Me.Text = "Editing Existing Group"
                 ' UPDATE needs ActiveItem set, since its text seeds the name box.
-                Me.NameTextBox.Text = CStr(_ActiveItem.Name)
+                Me.NameTextBox.Text = _ActiveItem.Name
         End Select
     End Sub
 

@@ -121,7 +121,7 @@ Public Class FrmMain
 
         'SAVE REPORT INFO TO DB
         AppPaths.LogCreateInfo(CStr(CType(GroupComboBox.SelectedItem, ComboItem).Value), _
-                            CStr(CType(GroupComboBox.SelectedItem, ComboItem).Key), _
+                            CType(GroupComboBox.SelectedItem, ComboItem).Key, _
                             CStr(PortTypeComboBox.SelectedItem))
         AppPaths.LogCreateConfig(CStr(PortTypeComboBox.SelectedItem))
 

@@ -58,7 +58,7 @@ Public Class FrmSettings
         GroupForm.ShowDialog()
         ' ShowDialog blocks until the group form closes, so the list is rebuilt only after any
         ' edit. The ID comes from the item that is still selected.
-        PortMonitor.Populate(LBxGroups, CInt(CType(Me.LBxGroups.SelectedItem, ListItem).ID))
+        PortMonitor.Populate(LBxGroups, CType(Me.LBxGroups.SelectedItem, ListItem).ID)
 
     End Sub
     Private Sub LBxGroups_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LBxGroups.SelectedIndexChanged
@@ -66,14 +66,13 @@ Public Class FrmSettings
         ' SelectedIndexChanged also fires when nothing is selected, so the switch list and caption
         ' are left as they were.
         If Me.LBxGroups.SelectedItem Is Nothing = False Then
-            PortMonitor.Fill(Me.LBxSwitches, CInt(CType(LBxGroups.SelectedItem, ListItem).ID))
+            PortMonitor.Fill(Me.LBxSwitches, CType(LBxGroups.SelectedItem, ListItem).ID)
             Me.GBxSwitches.Text = "Switches in: " & CType(LBxGroups.SelectedItem, ListItem).Name
         End If
 
     End Sub
     Private Sub BtnBrowseRepDir_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnBrowseRepDir.Click
 
-        Dim SetFolder As New FolderBrowserDialog
         ' A path that is empty, does not exist, or is not a folder, opens the dialog at C:\ instead.
         If System.IO.Directory.Exists(TBxRepDir.Text) Then
             FBrwsDSettings.SelectedPath = TBxRepDir.Text
@@ -105,7 +104,7 @@ Public Class FrmSettings
         SwitchForm.ShowDialog()
         ' The switch list is refilled for the group still selected, so it shows any changes made
         ' in the dialog.
-        PortMonitor.Fill(Me.LBxSwitches, CInt(CType(Me.LBxGroups.SelectedItem, ListItem).ID))
+        PortMonitor.Fill(Me.LBxSwitches, CType(Me.LBxGroups.SelectedItem, ListItem).ID)
 
     End Sub
     Private Sub BtnEditGroup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnEditGroup.Click
@@ -126,7 +125,7 @@ Public Class FrmSettings
         GroupForm.ActiveItem = CType(Me.LBxGroups.SelectedItem, ListItem)
         GroupForm.StartPosition = FormStartPosition.CenterParent
         GroupForm.ShowDialog()
-        PortMonitor.Populate(LBxGroups, CInt(CType(Me.LBxGroups.SelectedItem, ListItem).ID))
+        PortMonitor.Populate(LBxGroups, CType(Me.LBxGroups.SelectedItem, ListItem).ID)
 
     End Sub
     Private Sub BtnAddGroup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnAddGroup.Click
@@ -178,7 +177,7 @@ Public Class FrmSettings
 
         SwitchForm.StartPosition = FormStartPosition.CenterParent
         SwitchForm.ShowDialog()
-        PortMonitor.Fill(Me.LBxSwitches, CInt(CType(Me.LBxGroups.SelectedItem, ListItem).ID))
+        PortMonitor.Fill(Me.LBxSwitches, CType(Me.LBxGroups.SelectedItem, ListItem).ID)
 
     End Sub
     Private Sub BtnEditSwitch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnEditSwitch.Click
@@ -194,7 +193,7 @@ Public Class FrmSettings
         SwitchForm.ActiveItem = CType(LBxSwitches.SelectedItem, ListItem)
         SwitchForm.StartPosition = FormStartPosition.CenterParent
         SwitchForm.ShowDialog()
-        PortMonitor.Fill(LBxSwitches, CInt(CType(LBxGroups.SelectedItem, ListItem).ID))
+        PortMonitor.Fill(LBxSwitches, CType(LBxGroups.SelectedItem, ListItem).ID)
 
     End Sub
     Private Sub CloseTSMI_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CloseTSMI.Click
@@ -202,8 +201,7 @@ Public Class FrmSettings
     End Sub
     Private Sub BtnRemSwitch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnRemSwitch.Click
 
-        ' CType of Nothing stays Nothing, so this test catches an empty selection.
-        If CType(Me.LBxSwitches.SelectedItem, ListItem) Is Nothing Then
+        If Me.LBxSwitches.SelectedItem Is Nothing Then
             MsgBox("You did not select a group to remove.", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -215,7 +213,7 @@ Public Class FrmSettings
         End If
 
         PortMonitor.RemoveSwitch(CType(Me.LBxSwitches.SelectedItem, ListItem).ID)
-        PortMonitor.Fill(Me.LBxSwitches, CInt(CType(Me.LBxGroups.SelectedItem, ListItem).ID))
+        PortMonitor.Fill(Me.LBxSwitches, CType(Me.LBxGroups.SelectedItem, ListItem).ID)
 
     End Sub
 End Class
