@@ -14,7 +14,7 @@ Public Class FrmReport
     ''' One field for each of the Idle, Reliability, TX and RX boxes. A restore writes back the
     ''' value that its own box last recorded on KeyDown or MouseUp.
     ''' </summary>
-    Private ValueEditing, ReliabilityEditing, TXEditing, RXEditing As Integer
+    Private IdleEditing, ReliabilityEditing, TXEditing, RXEditing As Integer
     Public Sub New()
 
         ' This call is required by the Windows Form Designer.
@@ -164,7 +164,7 @@ Public Class FrmReport
         ' KeyUp sees the value after the keystroke. The control's own Maximum is 9999, so this 999
         ' limit exists only here. Typing 1500 puts back the value recorded at KeyDown.
         If NUDIdle.Value > 999 Then
-            NUDIdle.Value = ValueEditing
+            NUDIdle.Value = IdleEditing
             MsgBox("Maximum value in this place could be 999!", MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton1)
         End If
     End Sub
@@ -177,7 +177,7 @@ Public Class FrmReport
         ' 2. PUT VALUE BELOW MINIMUM
         ' 3. PUT VALUE CONTAINING ILLEGAL CHARACTER
         ' CODE ADDED TO RECORD LAST KNOWN VALIDATED DATA VALUE ON KEYPRESS
-        ValueEditing = Convert.ToInt32(NUDIdle.Value)
+        IdleEditing = Convert.ToInt32(NUDIdle.Value)
     End Sub
 
     Private Sub NUDIdle_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
@@ -186,7 +186,7 @@ Public Class FrmReport
         ' ValueChanged again, and that chain ends only if the restored value is 999 or less.
         If NUDIdle.Value > 999 Then
             MsgBox("Maximum value in this place could be 999!", MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton1)
-            NUDIdle.Value = ValueEditing
+            NUDIdle.Value = IdleEditing
         End If
     End Sub
 
@@ -194,7 +194,7 @@ Public Class FrmReport
                             ByVal e As System.Windows.Forms.MouseEventArgs) _
                             Handles NUDIdle.MouseUp
         ' Records the value after a spin-button click so the next restore returns to it.
-        ValueEditing = Convert.ToInt32(NUDIdle.Value)
+        IdleEditing = Convert.ToInt32(NUDIdle.Value)
     End Sub
 
     Private Sub NUDIdle_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NUDIdle.KeyPress
@@ -452,7 +452,7 @@ Public Class FrmReport
         CBxIdle.SelectedItem = AppPaths.GetValue("Report-CBxIdle")
         ' A stored value outside the control's Minimum..Maximum makes this assignment throw.
         ' Idle's Minimum is 1. The assignment also raises ValueChanged, which runs the 999 check
-        ' against ValueEditing.
+        ' against IdleEditing.
         NUDIdle.Value = CDec(AppPaths.GetValue("Report-NUDIdle"))
         ChkBxReliability.Checked = CBool(AppPaths.GetValue("Report-ChkBxReliability"))
         CBxReliability.SelectedItem = AppPaths.GetValue("Report-CBxReliability")

@@ -151,10 +151,10 @@ Public Class FrmSettings
         End If
 
         ' The group name sits between the resolved strings of the confirmation prompt.
-        Dim G As MsgBoxResult = MsgBox(StringResources.GetString(-1148904070) & CType(Me.LBxGroups.SelectedItem, ListItem).Name & StringResources.GetString(-1148904096) & StringResources.GetString(-1148904103), MsgBoxStyle.Question + MsgBoxStyle.YesNo)
+        Dim Answer As MsgBoxResult = MsgBox(StringResources.GetString(-1148904070) & CType(Me.LBxGroups.SelectedItem, ListItem).Name & StringResources.GetString(-1148904096) & StringResources.GetString(-1148904103), MsgBoxStyle.Question + MsgBoxStyle.YesNo)
 
         ' Answering No leaves the group and both lists untouched.
-        If G = MsgBoxResult.No Then
+        If Answer = MsgBoxResult.No Then
             Exit Sub
         End If
 
@@ -206,9 +206,9 @@ Public Class FrmSettings
             Exit Sub
         End If
 
-        Dim S As MsgBoxResult = MsgBox("Remove switch: " & CType(Me.LBxSwitches.SelectedItem, ListItem).Name, MsgBoxStyle.Question + MsgBoxStyle.YesNo)
+        Dim Answer As MsgBoxResult = MsgBox("Remove switch: " & CType(Me.LBxSwitches.SelectedItem, ListItem).Name, MsgBoxStyle.Question + MsgBoxStyle.YesNo)
 
-        If S = MsgBoxResult.No Then
+        If Answer = MsgBoxResult.No Then
             Exit Sub
         End If
 

@@ -7,7 +7,7 @@ Public Class FrmStatus
     Public Delegate Sub SwitchesTextSetter(ByVal LabelText As String)
     Public Delegate Sub PortsTextSetter(ByVal LabelText As String)
 
-    Private NxSwitchGroup As ComboItem
+    Private SwitchGroup As ComboItem
     Private Sizeable As Boolean = True
     Private SaveCursor As Cursor
     Private LoaderThread As Thread
@@ -27,14 +27,14 @@ Public Class FrmStatus
         Me.Cursor = Cursors.WaitCursor
         ' Group must be assigned before the form is shown. A GroupID of 1 is titled as loading
         ' every switch.
-        If NxSwitchGroup.Value = 1 Then
+        If SwitchGroup.Value = 1 Then
             Me.Text = "Loading all..."
         Else
-            Me.Text = "Loading " & NxSwitchGroup.Key & "..."
+            Me.Text = "Loading " & SwitchGroup.Key & "..."
         End If
         ' Maximum is the expected switch count. Both the timer and the polling loop stop once
         ' Value reaches it, so with zero switches they stop at once.
-        Me.PBarSwitchStatus.Maximum = AppPaths.GetNumberSwitches(NxSwitchGroup.Value)
+        Me.PBarSwitchStatus.Maximum = AppPaths.GetNumberSwitches(SwitchGroup.Value)
         Me.PBarSwitchStatus.Value = 0
         ' The poller only reports counts while the collector does the loading, and the two run
         ' side by side.
@@ -93,10 +93,10 @@ Public Class FrmStatus
 
     Public Property Group() As ComboItem
         Get
-            Return NxSwitchGroup
+            Return SwitchGroup
         End Get
         Set(ByVal Value As ComboItem)
-            NxSwitchGroup = Value
+            SwitchGroup = Value
         End Set
     End Property
 
@@ -112,6 +112,6 @@ Public Class FrmStatus
     End Sub
 
     Private Sub BgWkrCollector_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BgWkrCollector.DoWork
-        AppPaths.LoadStatus(NxSwitchGroup.Value)
+        AppPaths.LoadStatus(SwitchGroup.Value)
     End Sub
 End Class
