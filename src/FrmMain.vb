@@ -68,7 +68,7 @@ Public Class FrmMain
         'SAVE CURRENT GROUP SELECTION
         Try : AppPaths.SetSettingValue(StringResources.GetString(-1148910981), CStr(CType(GroupComboBox.SelectedItem, ComboItem).Value)) : Catch : AppPaths.SetSettingValue(StringResources.GetString(-1148910981), StringResources.GetString(-1148911101)) : End Try
 
-        'SAVE LAST DB USED
+        'SAVE LAST COLLECTOR USED
         AppPaths.SetSettingValue(StringResources.GetString(-1148911000), CStr(PortTypeComboBox.SelectedItem))
 
         SqlRunner.CloseDatabase()
@@ -81,7 +81,7 @@ Public Class FrmMain
 
         'SAVE OUTSTANDING SETTINGS
         Dim SaveGroupID As Int32 = CInt(CType(GroupComboBox.SelectedItem, ComboItem).Value)
-        Dim SaveDBname As String = CStr(PortTypeComboBox.SelectedItem)
+        Dim SaveCollector As String = CStr(PortTypeComboBox.SelectedItem)
 
         'ESTABLISH AND SHOW SETTINGS FORM
         Dim SettingsFrmMain As New FrmSettings
@@ -93,7 +93,7 @@ Public Class FrmMain
         Dim DefaultItem As New ComboItem(StringResources.GetString(-1148911083), StringResources.GetString(-1148911101))
         GroupComboBox.Items.Add(DefaultItem)
         AppPaths.PopulateComboGroups(GroupComboBox, CStr(SaveGroupID), 2)
-        PortTypeComboBox.SelectedItem = SaveDBname
+        PortTypeComboBox.SelectedItem = SaveCollector
         Me.ReportButton.Select()
     End Sub
 
@@ -145,11 +145,11 @@ Public Class FrmMain
         ReportSetupFrmMain.ShowDialog()
     End Sub
 
-    'CONNECTION CONFIGURATION MENU
+    'BROWSE CONTACTS MENU
     Private Sub ConBrowseMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConBrowseMenuItem.Click
-        Dim ConfigFrmMain As New FrmConBrowse
-        ConfigFrmMain.StartPosition = FormStartPosition.CenterParent
-        ConfigFrmMain.ShowDialog()
+        Dim ConBrowseFrmMain As New FrmConBrowse
+        ConBrowseFrmMain.StartPosition = FormStartPosition.CenterParent
+        ConBrowseFrmMain.ShowDialog()
     End Sub
 
     'REGISTER MENU CLICK
