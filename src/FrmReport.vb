@@ -12,7 +12,7 @@ Public Class FrmReport
     Private SureToClose As Boolean = True
     ''' <summary>
     ''' One field for each of the Idle, Reliability, TX and RX boxes. A restore writes back the
-    ''' value that its own box last recorded on KeyDown or MouseUp.
+    ''' value that its own box was loaded with or last recorded on KeyDown or MouseUp.
     ''' </summary>
     Private IdleEditing, ReliabilityEditing, TXEditing, RXEditing As Integer
     Public Sub New()
@@ -454,15 +454,19 @@ Public Class FrmReport
         ' Idle's Minimum is 1. The assignment also raises ValueChanged, which runs the 999 check
         ' against IdleEditing.
         NUDIdle.Value = CDec(AppPaths.GetValue("Report-NUDIdle"))
+        IdleEditing = Convert.ToInt32(NUDIdle.Value)
         ChkBxReliability.Checked = CBool(AppPaths.GetValue("Report-ChkBxReliability"))
         CBxReliability.SelectedItem = AppPaths.GetValue("Report-CBxReliability")
         NUDReliability.Value = CDec(AppPaths.GetValue("Report-NUDReliability"))
+        ReliabilityEditing = Convert.ToInt32(NUDReliability.Value)
         ChkBxTXLoad.Checked = CBool(AppPaths.GetValue("Report-ChkBxTXLoad"))
         CBxTXLoad.SelectedItem = AppPaths.GetValue("Report-CBxLoad")
         NUDTXLoad.Value = CDec(AppPaths.GetValue("Report-NUDTXLoad"))
+        TXEditing = Convert.ToInt32(NUDTXLoad.Value)
         ChkBxRXLoad.Checked = CBool(AppPaths.GetValue("Report-ChkBxRXLoad"))
         CBxRXLoad.SelectedItem = AppPaths.GetValue("Report-CBxRXLoad")
         NUDRXLoad.Value = CDec(AppPaths.GetValue("Report-NUDRXLoad"))
+        RXEditing = Convert.ToInt32(NUDRXLoad.Value)
         ChkBxIPError.Checked = CBool(AppPaths.GetValue("Report-ChkBxIPError"))
         CBxIPError.SelectedItem = AppPaths.GetValue("Report-CBxIPError")
         NUDIPError.Value = CDec(AppPaths.GetValue("Report-NUDIPError"))

@@ -85,6 +85,22 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub AnUpArrowAtTheLimitOfTheSavedValueGoesBackToIt()
+        FreshDatabase()
+        AppPaths.SetValue("Report-ChkBxTXLoad", "True")
+        AppPaths.SetValue("Report-NUDTXLoad", "255")
+        Using report As New FrmReport
+            report.Show()
+            Expect(Reply(DialogResult.OK))
+            report.NUDTXLoad.UpButton()
+            Assert.Equal("Maximum value in this place could be 255!", Messages(0))
+            Assert.Equal(255D, report.NUDTXLoad.Value)
+            Expect(Reply(DialogResult.Yes))
+            report.BtnCancel.PerformClick()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheCombinersFollowTheirMeasuresWhenTheTemplateLoads()
         FreshDatabase()
         AppPaths.SetValue("Report-ChkBxReliability", "True")
